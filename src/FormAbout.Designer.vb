@@ -24,4 +24,104 @@ Partial Class FormAbout
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
 
+    'NOTE: The following procedure is required by the Windows Form Designer
+    <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
+        Me.PictureBox1 = New System.Windows.Forms.PictureBox
+        Me.Label1 = New System.Windows.Forms.Label
+        Me.LabelVersion = New System.Windows.Forms.Label
+        Me.Label2 = New System.Windows.Forms.Label
+        Me.LinkLabelVersion = New System.Windows.Forms.LinkLabel
+        Me.Label5 = New System.Windows.Forms.Label
+        Me.LinkLabel1 = New System.Windows.Forms.LinkLabel
+        Me.Button1 = New System.Windows.Forms.Button
+        Me.WebClientVersion = New System.Net.WebClient
+        CType(Me.PictureBox1, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'PictureBox1
+        '
+        Me.PictureBox1.Location = New System.Drawing.Point(16, 16)
+        Me.PictureBox1.Name = "PictureBox1"
+        Me.PictureBox1.Size = New System.Drawing.Size(48, 48)
+        Me.PictureBox1.TabIndex = 0
+        Me.PictureBox1.TabStop = False
+        '
+        'Label1
+        '
+        Me.Label1.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Bold)
+        Me.Label1.Location = New System.Drawing.Point(80, 16)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(280, 24)
+        Me.Label1.TabIndex = 1
+        Me.Label1.Text = "HeadHunter"
+        '
+        'LabelVersion
+        '
+        Me.LabelVersion.Location = New System.Drawing.Point(80, 44)
+        Me.LabelVersion.Name = "LabelVersion"
+        Me.LabelVersion.Size = New System.Drawing.Size(280, 16)
+        Me.LabelVersion.TabIndex = 2
+        Me.LabelVersion.Text = "version"
+        '
+        'Label2
+        '
+        Me.Label2.Location = New System.Drawing.Point(16, 76)
+        Me.Label2.Name = "Label2"
+        Me.Label2.Size = New System.Drawing.Size(120, 16)
+        Me.Label2.TabIndex = 3
+        Me.Label2.Text = "Latest version:"
+        '
+        'LinkLabelVersion
+        '
+        Me.LinkLabelVersion.Location = New System.Drawing.Point(136, 76)
+        Me.LinkLabelVersion.Name = "LinkLabelVersion"
+        Me.LinkLabelVersion.Size = New System.Drawing.Size(224, 32)
+        Me.LinkLabelVersion.TabIndex = 4
+        Me.LinkLabelVersion.TabStop = True
+        Me.LinkLabelVersion.Text = "checking..."
+        '
+        'Label5
+        '
+        Me.Label5.Location = New System.Drawing.Point(16, 116)
+        Me.Label5.Name = "Label5"
+        Me.Label5.Size = New System.Drawing.Size(120, 16)
+        Me.Label5.TabIndex = 5
+        Me.Label5.Text = "Contact:"
+        '
+        'LinkLabel1
+        '
+        Me.LinkLabel1.Location = New System.Drawing.Point(136, 116)
+        Me.LinkLabel1.Name = "LinkLabel1"
+        Me.LinkLabel1.Size = New System.Drawing.Size(224, 16)
+        Me.LinkLabel1.TabIndex = 6
+        Me.LinkLabel1.TabStop = True
+        Me.LinkLabel1.Text = "headhunter@hh-vendor.example"
+        '
+        'Button1
+        '
+        Me.Button1.DialogResult = System.Windows.Forms.DialogResult.OK
+        Me.Button1.Location = New System.Drawing.Point(284, 144)
+        Me.Button1.Name = "Button1"
+        Me.Button1.Size = New System.Drawing.Size(76, 24)
+        Me.Button1.TabIndex = 7
+        Me.Button1.Text = "OK"
+        '
+        'FormAbout
+        '
+        Me.AcceptButton = Me.Button1
+        Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
+        Me.ClientSize = New System.Drawing.Size(376, 180)
+        Me.Controls.AddRange(New System.Windows.Forms.Control() {Me.Button1, Me.LinkLabel1, Me.Label5, Me.LinkLabelVersion, Me.Label2, Me.LabelVersion, Me.Label1, Me.PictureBox1})
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
+        Me.MaximizeBox = False
+        Me.MinimizeBox = False
+        Me.Name = "FormAbout"
+        Me.ShowInTaskbar = False
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
+        Me.Text = "About HeadHunter"
+        CType(Me.PictureBox1, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+
+    End Sub
+
 End Class

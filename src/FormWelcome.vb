@@ -32,7 +32,7 @@ Partial Public Class FormWelcome
             If CheckBox1.Checked Then
                 ' Case-insensitive, so any casing of "yes" is left as stored. "No" is written on
                 ' every uncheck.
-                If Not (UCase(mySettings.Item("Show `Welcome` dialog")) = "YES") Then
+                If Not (UCase(mySettings("Show `Welcome` dialog")) = "YES") Then
                     mySettings.SetSetting("Show `Welcome` dialog", "Yes")
                 End If
             Else

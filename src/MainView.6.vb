@@ -201,7 +201,7 @@ Partial Public Class MainView
         Dim xFrmPrint As FormPrint = New FormPrint(printTable)
         ' The province from the "State or province" setting goes both to the visible text box and
         ' to the print document.
-        xFrmPrint.TextBox_Province.Text = mySettings.Value("State or province")
+        xFrmPrint.TextBox_Province.Text = mySettings("State or province")
         xFrmPrint.myPrintDocument.Province = xFrmPrint.TextBox_Province.Text
         Me.AddOwnedForm(xFrmPrint)
         xFrmPrint.Show()
@@ -222,7 +222,7 @@ Partial Public Class MainView
         Next
 
         Dim xFrmPrint As FormPrint = New FormPrint(printTable)
-        xFrmPrint.TextBox_Province.Text = mySettings.Value("State or province")
+        xFrmPrint.TextBox_Province.Text = mySettings("State or province")
         xFrmPrint.myPrintDocument.Province = xFrmPrint.TextBox_Province.Text
         ' This is the only difference from MenuItem_Print_Click: the form opens in mailing label
         ' mode.

@@ -12,6 +12,27 @@ Partial Public Class MainView
     ''' list. The designer pattern disposes them together with the form.
     ''' </summary>
     Private components As System.ComponentModel.IContainer
+
+    Public Sub New()
+        MyBase.New()
+
+        'This call is required by the Windows Form Designer.
+        InitializeComponent()
+
+        'Add any initialization after the InitializeComponent() call
+        boolTheFormNotActivated = True
+        boolNotInCheckingInternetConnection = True
+    End Sub
+
+    'Form overrides dispose to clean up the component list.
+    Protected Overloads Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing Then
+            If Not (components Is Nothing) Then
+                components.Dispose()
+            End If
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
     ''' <summary>
     ''' All controls here are WithEvents so that event handlers can bind to them with Handles
     ''' clauses. Removing WithEvents, or renaming a field without updating its Handles clauses and

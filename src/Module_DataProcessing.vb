@@ -125,7 +125,7 @@ Module Module_DataProcessing
                             ' Column 1 of each returned item is the agent ID. Agents already in
                             ' the table are skipped, so no row is added twice.
                             If .Select("Agent_ID='" & AgentsEnum.Current(1) & "'").Length = 0 Then
-                                .Rows.Add(AgentsEnum.Current)
+                                .Rows.Add(CType(AgentsEnum.Current, Object()))
                             End If
                         End While 'loop will proced all items in myResult
                     End With

@@ -133,7 +133,7 @@ Module Module_RemoteFunctions
                 AgencyTable.BeginLoadData()
 
                 While enumObjects.MoveNext
-                    AgencyTable.Rows.Add(enumObjects.Current)
+                    AgencyTable.Rows.Add(CType(enumObjects.Current, Object()))
                 End While
 
                 AgencyTable.EndLoadData()
@@ -158,7 +158,7 @@ Module Module_RemoteFunctions
                     AgentsTable.BeginLoadData()
 
                     While enumObjects.MoveNext
-                        AgentsTable.Rows.Add(enumObjects.Current)
+                        AgentsTable.Rows.Add(CType(enumObjects.Current, Object()))
                     End While
 
                     AgentsTable.EndLoadData()

@@ -123,6 +123,8 @@ Module Module_SendMessage
 
     Friend Sub countMessagesToSend()
         ' Counts rows with Send checked, e.g. three checked rows give "3 destinations to send".
+        ' Mono binds DataGrid_To when the window first shows, before initSendMessageModule.
+        If mainForm Is Nothing Then Exit Sub
         mainForm.DataGrid_To.CaptionText = localTable.Compute("count(Send)", "Send=true").ToString & " destinations to send"
     End Sub
 
