@@ -11,6 +11,9 @@ Partial Public Class MainView
     ''' </summary>
     <STAThread()> _
     Public Shared Sub Main()
+        ' Under Mono the web requests post their continuations here, where the calls' WaitOne
+        ' blocks them; without this context they run on the thread pool as on Windows.
+        WindowsFormsSynchronizationContext.AutoInstall = False
         ' Run starts the message loop and blocks until this form closes, so closing the main view
         ' ends the application.
         System.Windows.Forms.Application.Run(New MainView)

@@ -327,9 +327,10 @@ Module Module_RemoteFunctions
 
                 ' Writing to the row here raises a Change action, not Add, so these assignments do
                 ' not run this branch again.
-                If Not e.Row.IsNull("PostalCode") AndAlso Not e.Row("PostalCode") = "" Then
-                    e.Row("PostalCode") = formatPostal(e.Row("PostalCode"))
-                End If
+                ' Formatted as checkPostal does, so a code the grid already formatted stays whole.
+                Dim postal As String = ""
+                If Not e.Row.IsNull("PostalCode") Then postal = e.Row("PostalCode")
+                If postal <> "" AndAlso checkPostal(postal, True) Then e.Row("PostalCode") = postal
 
                 If Not e.Row.IsNull("Phone") AndAlso Not e.Row("Phone") = "" Then
                     e.Row("Phone") = formatPhone(e.Row("Phone"))

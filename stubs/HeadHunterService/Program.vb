@@ -101,7 +101,7 @@ Module Program
             Dim contentType As String = "text/xml; charset=utf-8"
             Dim answer As String
             Dim url As String = requestLine(1)
-            Console.WriteLine(requestLine(0) & " " & url)
+            Console.WriteLine(Now.ToString("HH:mm:ss") & " " & requestLine(0) & " " & url)
             If requestLine(0) = "POST" Then
                 answer = SoapCall(Encoding.UTF8.GetString(body, 0, read))
             ElseIf url.EndsWith("/version.htm", StringComparison.OrdinalIgnoreCase) Then
@@ -117,7 +117,7 @@ Module Program
 
             Dim bytes() As Byte = Encoding.UTF8.GetBytes(answer)
             Dim header As String = "HTTP/1.1 " & status & vbCrLf & "Content-Type: " & contentType & vbCrLf & _
-                "Content-Length: " & bytes.Length & vbCrLf & "Connection: close" & vbCrLf & vbCrLf
+                "Content-Length: " & bytes.Length & vbCrLf & "Connection: close" & vbCrLf & "Proxy-Connection: close" & vbCrLf & vbCrLf
             Dim headerBytes() As Byte = Encoding.ASCII.GetBytes(header)
             stream.Write(headerBytes, 0, headerBytes.Length)
             stream.Write(bytes, 0, bytes.Length)
@@ -169,6 +169,7 @@ Module Program
         ns.AddNamespace("soap", "http://schemas.xmlsoap.org/soap/envelope/")
         Dim call_ As XmlElement = CType(doc.SelectSingleNode("/soap:Envelope/soap:Body/*", ns), XmlElement)
         Dim operation As String = call_.LocalName
+        Console.WriteLine("  " & operation)
         Dim result As Object()
         SyncLock Store
             Select Case operation

@@ -11,6 +11,7 @@ Imports System.Threading
 ''' </summary>
 Public Class ProgramWindow
     Public Shared ReadOnly StartupDialogs As New List(Of String)
+    Private Shared ReadOnly answered As New HashSet(Of Form)
     Public Shared ReadOnly Main As MainView = Start()
 
     Private Shared Function Start() As MainView
@@ -61,6 +62,32 @@ Public Class ProgramWindow
         Return seen
     End Function
 
+    ''' <summary>
+    ''' Presses the toolbar button with this tag, as a click on it does.
+    ''' </summary>
+    Public Shared Sub Press(ByVal bar As ToolBar, ByVal tag As String)
+        For Each button As ToolBarButton In bar.Buttons
+            If CStr(button.Tag) = tag Then
+                GetType(ToolBar).GetMethod("OnButtonClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(bar, New Object() {New ToolBarButtonClickEventArgs(button)})
+                Return
+            End If
+        Next
+        Throw New ArgumentException("No button " & tag)
+    End Sub
+
+    ''' <summary>
+    ''' The open form of type T, waiting for it to show.
+    ''' </summary>
+    Public Shared Function Find(Of T As Form)() As T
+        For i As Integer = 1 To 100
+            Dim found As Form = Nothing
+            Main.Invoke(New Action(Sub() found = OpenForms().FirstOrDefault(Function(f) TypeOf f Is T AndAlso f.Visible)))
+            If Not found Is Nothing Then Return CType(found, T)
+            Thread.Sleep(100)
+        Next
+        Throw New TimeoutException("No " & GetType(T).Name & " showed.")
+    End Function
+
     Private Shared Sub AnswerDialogs(ByVal seen As List(Of String), ByVal answer As Action(Of Form))
         For Each f As Form In OpenForms()
             If Not f.Visible Then Continue For
@@ -69,12 +96,17 @@ Public Class ProgramWindow
                 seen.Add(CStr(f.GetType().GetField("msgbox_text", flags).GetValue(f)))
                 Dim buttons As MessageBoxButtons = CType(f.GetType().GetField("msgbox_buttons", flags).GetValue(f), MessageBoxButtons)
                 f.DialogResult = If(buttons = MessageBoxButtons.YesNo, DialogResult.Yes, DialogResult.OK)
+            ElseIf answered.Contains(f) Then
+                Continue For
             ElseIf TypeOf f Is FormWelcome Then
                 seen.Add(f.Name)
-                CType(f, FormWelcome).ButtonEnter.PerformClick()
+                answered.Add(f)
+                f.BeginInvoke(New Action(AddressOf CType(f, FormWelcome).ButtonEnter.PerformClick))
             ElseIf f.Modal AndAlso Not answer Is Nothing Then
+                ' Answered later on, so that a dialog the answer opens is answered in turn.
                 seen.Add(f.Name)
-                answer(f)
+                answered.Add(f)
+                f.BeginInvoke(New Action(Sub() answer(f)))
             End If
         Next
     End Sub
