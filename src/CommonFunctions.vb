@@ -65,8 +65,35 @@ Module CommonFunctions
         formatPostal = UCase(Mid(postal, 1, 3) & " " & Mid(postal, 4, 3))
     End Function
 
+    ''' <summary>
+    ''' Orders the agency nodes by the text of the detail node that childname names, as
+    ''' LoadFirstData writes them. Agencies without that detail go last. Each node is moved whole,
+    ''' with its details and its Tag.
+    ''' </summary>
     Friend Sub sortTreeViewByChild(ByRef tree As TreeView, ByVal childname As String)
-        messageProcessor("Sorting agencies by " & childname & " is not implemented yet")
+        Dim prefix As String
+        Select Case LCase(childname)
+            Case "postal code" : prefix = "zip/postal: "
+            Case "city" : prefix = "city: "
+            Case "type" : prefix = "type: "
+            Case Else : Exit Sub
+        End Select
+
+        Dim nodes(tree.Nodes.Count - 1) As TreeNode
+        Dim keys(tree.Nodes.Count - 1) As String
+        tree.Nodes.CopyTo(nodes, 0)
+        For i As Integer = 0 To nodes.Length - 1
+            keys(i) = "2"
+            For Each detail As TreeNode In nodes(i).Nodes
+                If Left(detail.Text, Len(prefix)) = prefix Then keys(i) = "1" & Mid(detail.Text, Len(prefix) + 1) : Exit For
+            Next
+        Next
+        Array.Sort(keys, nodes)
+
+        tree.BeginUpdate()
+        tree.Nodes.Clear()
+        tree.Nodes.AddRange(nodes)
+        tree.EndUpdate()
     End Sub
 
     ''' <summary>
