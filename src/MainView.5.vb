@@ -409,9 +409,9 @@ Partial Public Class MainView
                         newitem.ImageIndex = 11
                     End If
                     newitem.Tag = fname
-                    ' The list shows the name after the last backslash. The full path is kept in
-                    ' Tag.
-                    newitem.Text = Mid(fname, InStrRev(fname, "\", , CompareMethod.Text) + 1)
+                    ' The list shows the name after the last path separator. The full path is kept
+                    ' in Tag.
+                    newitem.Text = Mid(fname, InStrRev(fname, Path.DirectorySeparatorChar, , CompareMethod.Text) + 1)
                     ' One item is reused for every file, so a clone is added each time to give
                     ' each file its own entry.
                     Me.ListView_Attachments.Items.Add(newitem.Clone)

@@ -133,11 +133,11 @@ Partial Public Class MainView
 
     ''' <summary>
     ''' This runs on key up, after the grid has handled Ctrl+C. Overwriting the clipboard here
-    ''' replaces whatever the grid copied.
+    ''' replaces whatever the grid copied. KeyCode, as Mono's KeyValue keeps the modifier bits.
     ''' </summary>
     Private Sub DataGrid_EditAgency_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles DataGrid_EditAgency.KeyUp
         Dim ctrl As Boolean = True
-        If e.Control = ctrl And e.KeyValue = Keys.C Then
+        If e.Control = ctrl And e.KeyCode = Keys.C Then
             Dim errMsg As String = "Copying is not allowed."
             Clipboard.SetDataObject(errMsg, True)
             Clipboard.SetDataObject(errMsg, True)
@@ -156,7 +156,7 @@ Partial Public Class MainView
 
     Private Sub DataGrid_To_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles DataGrid_To.KeyUp
         Dim ctrl As Boolean = True
-        If e.Control = ctrl And e.KeyValue = Keys.C Then
+        If e.Control = ctrl And e.KeyCode = Keys.C Then
             Dim errMsg As String = "Copying is not allowed."
             Clipboard.SetDataObject(errMsg, True)
             Clipboard.SetDataObject(errMsg, True)

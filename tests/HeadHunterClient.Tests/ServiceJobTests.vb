@@ -15,7 +15,7 @@ Public Class ServiceJobTests
     Public Sub AgenciesLoadWithDetailsAndAgentsOfTheSelectedOne()
         ProgramWindow.Run(Sub()
                               window.MenuItemRefresh.PerformClick()
-                              Assert.Equal(4, window.TreeView_Agencies.Nodes.Count)
+                              Assert.Equal(5, window.TreeView_Agencies.Nodes.Count)
                               Dim agency As TreeNode = AgencyNode("Northern Staffing Partners")
                               Assert.Contains("city: Toronto", agency.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
                               Assert.Contains("zip/postal: M5X 1A9", agency.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
