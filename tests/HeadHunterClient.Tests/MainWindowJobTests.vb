@@ -19,10 +19,6 @@ Public Class MainWindowJobTests
         Return IO.File.ReadAllText(IO.Path.Combine(Application.StartupPath, "HHSettings.xml"))
     End Function
 
-    Private Function AgencyNode(ByVal name As String) As TreeNode
-        Return window.TreeView_Agencies.Nodes.Cast(Of TreeNode).FirstOrDefault(Function(n) n.Text = name)
-    End Function
-
     ''' <summary>
     ''' The addresses the EXPLORER stand-in on PATH was given.
     ''' </summary>
@@ -44,10 +40,6 @@ Public Class MainWindowJobTests
         Assert.Contains(address, ExplorerLog())
     End Sub
 
-    Private Shared Sub Raise(ByVal target As Control, ByVal method As String, ByVal e As EventArgs)
-        target.GetType().GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {e.GetType()}, Nothing).Invoke(target, {e})
-    End Sub
-
     <Fact>
     Public Sub SettingsWindowSavesAtOnceSwitchesToStatesAndApplies()
         ProgramWindow.Run(Sub() window.MenuItem_Settings.PerformClick())
@@ -65,12 +57,12 @@ Public Class MainWindowJobTests
                               province.SelectedItem = "New York"
                               Assert.True(form.settings.ToolBarButton1.Enabled)
                               ProgramWindow.Press(form.settings.ToolBar1, "Apply")
-                              Assert.NotNull(AgencyNode("Empire Search Associates"))
+                              Assert.NotNull(ProgramWindow.AgencyNode("Empire Search Associates"))
 
                               SettingBox(form, "Country").SelectedItem = "Canada"
                               SettingBox(form, "State or province").SelectedItem = "Ontario"
                               ProgramWindow.Press(form.settings.ToolBar1, "Apply")
-                              Assert.NotNull(AgencyNode("Northern Staffing Partners"))
+                              Assert.NotNull(ProgramWindow.AgencyNode("Northern Staffing Partners"))
                               form.Close()
                           End Sub)
     End Sub
@@ -131,7 +123,7 @@ Public Class MainWindowJobTests
         ProgramWindow.Run(Sub()
                               window.TabControl1.SelectedIndex = 0
                               window.TabControl2.SelectedIndex = 0
-                              window.TreeView_Agencies.SelectedNode = AgencyNode("Northern Staffing Partners")
+                              window.TreeView_Agencies.SelectedNode = ProgramWindow.AgencyNode("Northern Staffing Partners")
                               window.TabControl2.SelectedIndex = 1
                               Dim map As String = window.WebBrowser1.LocationURL
                               Assert.StartsWith("http://www.mapquest.com/maps/map.adp?country=CA&address=100 King Street West&city=Toronto&state=ON&zipcode=M5X1A9", map)
@@ -142,7 +134,7 @@ Public Class MainWindowJobTests
                               window.TabControl2.SelectedIndex = 2
                               Assert.Equal("http://www.northernstaffing.example", window.WebBrowser2.LocationURL)
                               ProgramWindow.Press(window.ToolBar3, "Open Web Page in External Browser")
-                              window.TreeView_Agencies.SelectedNode = AgencyNode("Northern Staffing Partners Ottawa")
+                              window.TreeView_Agencies.SelectedNode = ProgramWindow.AgencyNode("Northern Staffing Partners Ottawa")
                               Assert.Equal("about:blank", window.WebBrowser2.LocationURL)
                               window.TabControl2.SelectedIndex = 0
                           End Sub)
@@ -236,11 +228,11 @@ Public Class MainWindowJobTests
         Dim sentBefore As Integer = localTable.Select("Sent=true").Length
         ProgramWindow.Run(Sub()
                               window.DateTimePicker1.Value = Today.AddDays(1)
-                              Raise(window.DateTimePicker1, "OnCloseUp", EventArgs.Empty)
+                              ProgramWindow.Raise(window.DateTimePicker1, "OnCloseUp", EventArgs.Empty)
                               Assert.True(UserLoggedIn)
                               Assert.Equal(0, localTable.Select("Sent=true").Length)
                               window.DateTimePicker1.Value = Today.AddDays(-30)
-                              Raise(window.DateTimePicker1, "OnCloseUp", EventArgs.Empty)
+                              ProgramWindow.Raise(window.DateTimePicker1, "OnCloseUp", EventArgs.Empty)
                               Assert.Equal(sentBefore, localTable.Select("Sent=true").Length)
                           End Sub)
     End Sub
@@ -248,7 +240,7 @@ Public Class MainWindowJobTests
     <Fact>
     Public Sub CtrlCInTheAgencyGridsPutsTheMessageOnTheClipboard()
         For Each grid As DataGrid In {window.DataGrid_EditAgency, window.DataGrid_To}
-            Dim messages As List(Of String) = ProgramWindow.Run(Sub() Raise(grid, "OnKeyUp", New KeyEventArgs(Keys.C Or Keys.Control)))
+            Dim messages As List(Of String) = ProgramWindow.Run(Sub() ProgramWindow.Raise(grid, "OnKeyUp", New KeyEventArgs(Keys.C Or Keys.Control)))
             Assert.Equal({"Copying is not allowed."}, messages)
             ProgramWindow.Run(Sub() Assert.Equal("Copying is not allowed.", Clipboard.GetText()))
         Next

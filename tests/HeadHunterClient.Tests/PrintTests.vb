@@ -34,7 +34,7 @@ Public Class PrintTests
     Private Shared Function PrintToPdf(ByVal form As FormPrint) As String
         IO.Directory.CreateDirectory(pdfFolder)
         Dim before As String() = IO.Directory.GetFiles(pdfFolder)
-        ProgramWindow.Run(Sub() GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(form.PictureBox1, New Object() {EventArgs.Empty}), Sub(dialog) dialog.DialogResult = DialogResult.OK)
+        ProgramWindow.Run(Sub() ProgramWindow.Raise(form.PictureBox1, "OnClick", EventArgs.Empty), Sub(dialog) dialog.DialogResult = DialogResult.OK)
         For i As Integer = 1 To 100
             Dim written As String = IO.Directory.GetFiles(pdfFolder).Except(before).FirstOrDefault()
             If written IsNot Nothing Then Return written

@@ -68,12 +68,26 @@ Public Class ProgramWindow
     Public Shared Sub Press(ByVal bar As ToolBar, ByVal tag As String)
         For Each button As ToolBarButton In bar.Buttons
             If CStr(button.Tag) = tag Then
-                GetType(ToolBar).GetMethod("OnButtonClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(bar, New Object() {New ToolBarButtonClickEventArgs(button)})
+                Raise(bar, "OnButtonClick", New ToolBarButtonClickEventArgs(button))
                 Return
             End If
         Next
         Throw New ArgumentException("No button " & tag)
     End Sub
+
+    ''' <summary>
+    ''' Raises a control's event through its protected On... method, as the control does.
+    ''' </summary>
+    Public Shared Sub Raise(ByVal target As Control, ByVal method As String, ByVal e As EventArgs)
+        target.GetType().GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {e.GetType()}, Nothing).Invoke(target, {e})
+    End Sub
+
+    ''' <summary>
+    ''' The agency's node in the tree, or Nothing.
+    ''' </summary>
+    Public Shared Function AgencyNode(ByVal name As String) As TreeNode
+        Return Main.TreeView_Agencies.Nodes.Cast(Of TreeNode).FirstOrDefault(Function(n) n.Text = name)
+    End Function
 
     ''' <summary>
     ''' The open form of type T, waiting for it to show.

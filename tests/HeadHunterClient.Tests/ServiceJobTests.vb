@@ -4,19 +4,12 @@
 Public Class ServiceJobTests
     Private ReadOnly window As MainView = ProgramWindow.Main
 
-    Private Function AgencyNode(ByVal name As String) As TreeNode
-        For Each node As TreeNode In window.TreeView_Agencies.Nodes
-            If node.Text = name Then Return node
-        Next
-        Return Nothing
-    End Function
-
     <Fact>
     Public Sub AgenciesLoadWithDetailsAndAgentsOfTheSelectedOne()
         ProgramWindow.Run(Sub()
                               window.MenuItemRefresh.PerformClick()
                               Assert.Equal(5, window.TreeView_Agencies.Nodes.Count)
-                              Dim agency As TreeNode = AgencyNode("Northern Staffing Partners")
+                              Dim agency As TreeNode = ProgramWindow.AgencyNode("Northern Staffing Partners")
                               Assert.Contains("city: Toronto", agency.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
                               Assert.Contains("zip/postal: M5X 1A9", agency.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
                               window.TabControl2.SelectedIndex = 0
@@ -72,9 +65,9 @@ Public Class ServiceJobTests
         Assert.Contains("Agency list updated: 1 added, 1 changed, 1 deleted.", messages)
         ProgramWindow.Run(Sub()
                               window.MenuItemRefresh.PerformClick()
-                              Assert.NotNull(AgencyNode("Hamilton Harbour Jobs"))
-                              Assert.Null(AgencyNode("Lakeshore Temps"))
-                              Assert.Contains("city: St. Thomas", AgencyNode("Forest City Careers").Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
+                              Assert.NotNull(ProgramWindow.AgencyNode("Hamilton Harbour Jobs"))
+                              Assert.Null(ProgramWindow.AgencyNode("Lakeshore Temps"))
+                              Assert.Contains("city: St. Thomas", ProgramWindow.AgencyNode("Forest City Careers").Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
                           End Sub)
     End Sub
 
