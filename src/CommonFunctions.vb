@@ -11,7 +11,7 @@ Module CommonFunctions
     Friend Function checkEmail(ByVal email As String) As Boolean
         Try
             Dim length As Byte = CByte(Len(email))
-            Dim posDot As Byte = CByte(InStr(email, ".", CompareMethod.Text))
+            Dim posDot As Byte = CByte(InStrRev(email, ".", -1, CompareMethod.Text))
             Dim posAt As Byte = CByte(InStr(email, "@", CompareMethod.Text))
             If length > 4 And posAt > 1 And posDot > 3 And posDot > posAt And posDot < length Then
                 Return True

@@ -69,6 +69,9 @@ Public Class ComponentPrint
     Private myPrintLabels As Boolean = False
     Private myFont As Drawing.Font
     Private myProvince As String
+    ' Without NoClip, Mono prints nothing of a one-line cell below the top of a printer's page.
+    ' LineLimit keeps one whole line a cell.
+    Private cellFormat As New StringFormat(StringFormatFlags.NoClip Or StringFormatFlags.LineLimit)
     ''' <summary>
     ''' Number of labels across the page. It divides the page width, so keep it at least 1.
     ''' </summary>
@@ -142,6 +145,8 @@ Public Class ComponentPrint
 
     Public Sub ComponentPrint_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles Me.PrintPage
         If myFrom Is GetType(DataTable) Then
+            ' Mono's printer page takes a display unit (1/100 inch) for a point (1/72 inch).
+            If Not Me.PrintController.IsPreview AndAlso Type.GetType("Mono.Runtime") IsNot Nothing Then e.Graphics.ScaleTransform(0.72F, 0.72F)
             If myPrintLabels Then
                 Me.printLabelsFromTable(e, 4)
             Else
@@ -353,20 +358,20 @@ Public Class ComponentPrint
         If Row.IsNull("Name") = False Then
             curString = Row.Item("Name")
         End If
-        graph.DrawString(curString, pFont, Brushes.Black, curRectF)
+        graph.DrawString(curString, pFont, Brushes.Black, curRectF, cellFormat)
 
         curRectF = New RectangleF(x, y + pFont.Height, LabelWidth, pFont.Height)
         curString = Row.Item("Address") & ", "
-        graph.DrawString(curString, pFont, Brushes.Black, curRectF)
+        graph.DrawString(curString, pFont, Brushes.Black, curRectF, cellFormat)
 
         curRectF = New RectangleF(x, y + pFont.Height * 2, LabelWidth, pFont.Height)
         curString = FCase(Row.Item("City")) & ", "
         If province <> "" Then curString = curString & FCase(province) & ", "
-        graph.DrawString(curString, pFont, Brushes.Black, curRectF)
+        graph.DrawString(curString, pFont, Brushes.Black, curRectF, cellFormat)
 
         curRectF = New RectangleF(x, y + pFont.Height * 3, LabelWidth, pFont.Height)
         curString = UCase(Row.Item("ZIP/Postal"))
-        graph.DrawString(curString, pFont, Brushes.Black, curRectF)
+        graph.DrawString(curString, pFont, Brushes.Black, curRectF, cellFormat)
 
         Return True
     End Function
@@ -417,7 +422,7 @@ Public Class ComponentPrint
 
             ' Each cell is narrowed by spaceBetweanColumns to leave a gap before the next column.
             curRectF = New RectangleF(x + xOffset, y, cColumnWidth - spaceBetweanColumns, pFont.Height)
-            graph.DrawString(curString, pFont, Brushes.Black, curRectF)
+            graph.DrawString(curString, pFont, Brushes.Black, curRectF, cellFormat)
 
         Next
     End Sub

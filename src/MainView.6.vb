@@ -154,6 +154,24 @@ Partial Public Class MainView
 
     End Sub
 
+    ''' <summary>
+    ''' Under Mono a clicked cell is edited in a text box of the grid's own, which takes the keys and
+    ''' raises no key up: its key down, after its own copy, goes to the grid's handler.
+    ''' </summary>
+    Private Sub DataGrid_EditAgency_ControlAdded(ByVal sender As Object, ByVal e As System.Windows.Forms.ControlEventArgs) Handles DataGrid_EditAgency.ControlAdded
+        AddHandler e.Control.KeyDown, AddressOf DataGrid_EditAgency_KeyUp
+    End Sub
+
+    Private Sub DataGrid_To_ControlAdded(ByVal sender As Object, ByVal e As System.Windows.Forms.ControlEventArgs) Handles DataGrid_To.ControlAdded
+        AddHandler e.Control.KeyDown, AddressOf DataGrid_To_KeyUp
+    End Sub
+
+    Private Sub DataGrid_EditAgency_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles DataGrid_EditAgency.VisibleChanged
+        ' Mono's DataView tells no change after EndLoadData, and its grid takes none while hidden:
+        ' the shown grid counts the loaded agencies here.
+        If DataGrid_EditAgency.Visible Then CType(BindingContext(ProjectData, "vCompany"), CurrencyManager).Refresh()
+    End Sub
+
     Private Sub DataGrid_To_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles DataGrid_To.KeyUp
         Dim ctrl As Boolean = True
         If e.Control = ctrl And e.KeyCode = Keys.C Then

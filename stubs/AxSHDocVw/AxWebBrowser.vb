@@ -54,6 +54,8 @@ Public Class AxWebBrowser
 
     Private Sub Load()
         RaiseEvent ProgressChange(Me, New DWebBrowserEvents2_ProgressChangeEvent(100, 100))
+        ' The address is shown as it was sent, "&" included.
+        UseMnemonic = False
         Text = LocationURL
         RaiseEvent ProgressChange(Me, New DWebBrowserEvents2_ProgressChangeEvent(0, 100))
     End Sub

@@ -237,13 +237,43 @@ Public Class MainWindowJobTests
                           End Sub)
     End Sub
 
+    ''' <summary>
+    ''' Clicks a cell of the grid and presses Ctrl+C, as a user does, and returns the messages shown.
+    ''' </summary>
+    Private Shared Function CtrlCOnACell(ByVal grid As DataGrid) As List(Of String)
+        Dim cell As Drawing.Point
+        ProgramWindow.Run(Sub() cell = grid.PointToScreen(grid.GetCellBounds(0, 1).Location + New Drawing.Size(5, 5)))
+        Xdotool("mousemove " & cell.X & " " & cell.Y & " click 1")
+        Threading.Thread.Sleep(1000)
+        Xdotool("key ctrl+c")
+        Return ProgramWindow.Run(Sub()
+                                     For i As Integer = 1 To 20
+                                         Application.DoEvents()
+                                         Threading.Thread.Sleep(50)
+                                     Next
+                                 End Sub)
+    End Function
+
     <Fact>
-    Public Sub CtrlCInTheAgencyGridsPutsTheMessageOnTheClipboard()
-        For Each grid As DataGrid In {window.DataGrid_EditAgency, window.DataGrid_To}
-            Dim messages As List(Of String) = ProgramWindow.Run(Sub() ProgramWindow.Raise(grid, "OnKeyUp", New KeyEventArgs(Keys.C Or Keys.Control)))
-            Assert.Equal({"Copying is not allowed."}, messages)
-            ProgramWindow.Run(Sub() Assert.Equal("Copying is not allowed.", Clipboard.GetText()))
-        Next
+    Public Sub CtrlCOnACellOfTheAgencyGridsPutsTheMessageOnTheClipboard()
+        Session.Start()
+        ProgramWindow.Run(Sub()
+                              window.TabControl1.SelectedIndex = 0
+                              window.TabControl2.SelectedIndex = 3
+                          End Sub)
+        Assert.Equal({"Copying is not allowed."}, CtrlCOnACell(window.DataGrid_EditAgency))
+        Assert.Equal("Copying is not allowed.", ProgramWindow.Output("xclip", "-o -selection clipboard"))
+        ProgramWindow.Run(Sub()
+                              window.TabControl2.SelectedIndex = 0
+                              window.TabControl1.SelectedIndex = 2
+                              window.TabControl_SendMessage.SelectedIndex = 1
+                          End Sub)
+        Assert.Equal({"Copying is not allowed."}, CtrlCOnACell(window.DataGrid_To))
+        Assert.Equal("Copying is not allowed.", ProgramWindow.Output("xclip", "-o -selection clipboard"))
+        ProgramWindow.Run(Sub()
+                              window.TabControl_SendMessage.SelectedIndex = 0
+                              window.TabControl1.SelectedIndex = 0
+                          End Sub)
     End Sub
 
     <Fact>
@@ -258,14 +288,7 @@ Public Class MainWindowJobTests
     End Sub
 
     Private Shared Function Xdotool(ByVal arguments As String) As String()
-        Dim run As New ProcessStartInfo("xdotool", arguments)
-        run.UseShellExecute = False
-        run.RedirectStandardOutput = True
-        Using tool As Process = Process.Start(run)
-            Dim output As String = tool.StandardOutput.ReadToEnd()
-            tool.WaitForExit()
-            Return output.Split({ControlChars.Lf}, StringSplitOptions.RemoveEmptyEntries)
-        End Using
+        Return ProgramWindow.Output("xdotool", arguments).Split({ControlChars.Lf}, StringSplitOptions.RemoveEmptyEntries)
     End Function
 
     Private Shared Function WaitForWindow(ByVal name As String, ByVal known As String()) As String

@@ -28,8 +28,9 @@ Public Class PrintTests
     End Function
 
     ''' <summary>
-    ''' Prints through the printer picture, answering the print dialog with OK, and returns the PDF
-    ''' the PDF printer writes.
+    ''' Prints through the printer picture, answering the print dialog with OK, and returns the text
+    ''' of the PDF the PDF printer writes, its spaces and line ends made single spaces and its
+    ''' ligatures letters.
     ''' </summary>
     Private Shared Function PrintToPdf(ByVal form As FormPrint) As String
         IO.Directory.CreateDirectory(pdfFolder)
@@ -37,7 +38,11 @@ Public Class PrintTests
         ProgramWindow.Run(Sub() ProgramWindow.Raise(form.PictureBox1, "OnClick", EventArgs.Empty), Sub(dialog) dialog.DialogResult = DialogResult.OK)
         For i As Integer = 1 To 100
             Dim written As String = IO.Directory.GetFiles(pdfFolder).Except(before).FirstOrDefault()
-            If written IsNot Nothing Then Return written
+            If written IsNot Nothing AndAlso New IO.FileInfo(written).Length > 0 Then
+                Threading.Thread.Sleep(500)
+                Dim text As String = ProgramWindow.Output("pdftotext", """" & written & """ -").Normalize(System.Text.NormalizationForm.FormKC)
+                Return String.Join(" ", text.Split(New Char() {" "c, ControlChars.Lf, ControlChars.FormFeed}, StringSplitOptions.RemoveEmptyEntries))
+            End If
             Threading.Thread.Sleep(200)
         Next
         Throw New TimeoutException("The PDF printer wrote nothing.")
@@ -61,7 +66,12 @@ Public Class PrintTests
                               Assert.Equal(2, form.PrintPreviewControl1.Rows)
                               Assert.Equal(1, Preview(form.myPrintDocument).Length)
                           End Sub)
-        Assert.True(New IO.FileInfo(PrintToPdf(form)).Length > 0)
+        Dim printed As String = PrintToPdf(form)
+        For Each row As DataRow In form.myPrintDocument.table.Rows
+            Assert.Contains(CStr(row("Name")) & " ", printed)
+            Assert.Contains(" " & CStr(row("City")) & " ", printed)
+            Assert.Contains(" " & CStr(row("Phone")), printed)
+        Next
     End Sub
 
     <Fact>
@@ -81,7 +91,14 @@ Public Class PrintTests
                               Assert.True(form.myPrintDocument.PrintLabels)
                               Assert.Equal(1, Preview(form.myPrintDocument).Length)
                           End Sub)
-        Assert.True(New IO.FileInfo(PrintToPdf(form)).Length > 0)
+        Dim printed As String = PrintToPdf(form)
+        ' Three labels a row: the last one stands in the second row.
+        Dim labels As DataRow() = form.myPrintDocument.table.Select("Address<>'' AND City<>'' AND [ZIP/Postal]<>''")
+        Assert.True(labels.Length > 3)
+        For Each row As DataRow In labels
+            Assert.Contains(CStr(row("Name")) & " " & CStr(row("Address")) & ", ", printed)
+            Assert.Contains(CStr(row("City")) & ", Ontario, " & UCase(CStr(row("ZIP/Postal"))), printed)
+        Next
     End Sub
 
     Private Shared Function Table(ByVal rows As Integer, ByVal text As String) As DataTable

@@ -83,6 +83,20 @@ Public Class ProgramWindow
     End Sub
 
     ''' <summary>
+    ''' What the program of that name prints for these arguments.
+    ''' </summary>
+    Public Shared Function Output(ByVal program As String, ByVal arguments As String) As String
+        Dim run As New ProcessStartInfo(program, arguments)
+        run.UseShellExecute = False
+        run.RedirectStandardOutput = True
+        Using tool As Process = Process.Start(run)
+            Dim text As String = tool.StandardOutput.ReadToEnd()
+            tool.WaitForExit()
+            Return text
+        End Using
+    End Function
+
+    ''' <summary>
     ''' The agency's node in the tree, or Nothing.
     ''' </summary>
     Public Shared Function AgencyNode(ByVal name As String) As TreeNode

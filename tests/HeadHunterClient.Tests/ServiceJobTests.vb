@@ -72,14 +72,34 @@ Public Class ServiceJobTests
     End Sub
 
     <Fact>
+    Public Sub AddEditAgencyGridShowsEveryAgencyLoadedWhileHidden()
+        Session.Start()
+        ProgramWindow.Run(Sub()
+                              window.TabControl1.SelectedIndex = 0
+                              window.TabControl2.SelectedIndex = 0
+                              window.MenuItemRefresh.PerformClick()
+                              window.TabControl2.SelectedIndex = 3
+                              Dim grid As DataGrid = window.DataGrid_EditAgency
+                              ' The last agency's row and the new-row line below it.
+                              Dim newRow As Integer = ProjectData.Tables("vCompany").Rows.Count
+                              Assert.True(grid.ClientRectangle.Contains(grid.GetCellBounds(newRow - 1, 1).Location))
+                              Assert.True(grid.ClientRectangle.Contains(grid.GetCellBounds(newRow, 1).Location))
+                              window.TabControl2.SelectedIndex = 0
+                          End Sub)
+    End Sub
+
+    <Fact>
     Public Sub BadPostalCodeOrEmailKeepsContinueDisabledAndResetUndoes()
         Session.Start()
         Dim agencies As DataTable = ProjectData.Tables("vCompany")
         Dim agency As DataRow = agencies.Rows(0)
         Dim city As String = CStr(agency("City"))
         Dim messages As List(Of String) = ProgramWindow.Run(Sub()
+                                                                ' A dot before the @ is allowed, but one after it is needed.
+                                                                agency("Email") = "jane.doe@mail.example"
+                                                                Assert.Equal("", agency.GetColumnError("Email"))
                                                                 agency("PostalCode") = "12"
-                                                                agency("Email") = "nobody"
+                                                                agency("Email") = "jane.doe@mailexample"
                                                                 agency("City") = "Elsewhere"
                                                                 ProgramWindow.Press(window.ToolBar4, "apply")
                                                             End Sub)
