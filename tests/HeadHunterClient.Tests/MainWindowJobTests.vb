@@ -217,9 +217,13 @@ Public Class MainWindowJobTests
         ProgramWindow.Run(Sub()
                               Assert.Equal("resume.doc", window.ListView_Attachments.Items(0).Text)
                               Assert.Equal(10, window.ListView_Attachments.Items(0).ImageIndex)
+                              ' The list is picked from as the user sees it: Mono's shows no selection before it is on screen.
+                              window.TabControl1.SelectedIndex = 2
+                              window.TabControl_SendMessage.SelectedIndex = 0
                               window.ListView_Attachments.Items(0).Selected = True
                               ProgramWindow.Press(window.ToolBar_AttachmentAdd, "remove")
                               Assert.Equal(0, window.ListView_Attachments.Items.Count)
+                              window.TabControl1.SelectedIndex = 0
 
                               window.TextBoxMessageSubject.Text = "Hello"
                               localTable.Select("Sent=false", "CompanyID")(0)("Send") = True
