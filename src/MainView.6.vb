@@ -172,6 +172,13 @@ Partial Public Class MainView
         If DataGrid_EditAgency.Visible Then CType(BindingContext(ProjectData, "vCompany"), CurrencyManager).Refresh()
     End Sub
 
+    Private Sub DataGrid_Titles_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles DataGrid_Titles.Enter
+        ' Mono's grid, entered on its new-row line, edits it with no row added, and the first value
+        ' typed there is lost: setting the cell again adds the row, as a move onto that line does.
+        ' Only there: on a loaded row it would write the grid's last edit into that row.
+        If DataGrid_Titles.CurrentRowIndex = CType(BindingContext(UserData, "Titles"), CurrencyManager).Count Then DataGrid_Titles.CurrentCell = DataGrid_Titles.CurrentCell
+    End Sub
+
     Private Sub DataGrid_To_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles DataGrid_To.KeyUp
         Dim ctrl As Boolean = True
         If e.Control = ctrl And e.KeyCode = Keys.C Then

@@ -170,6 +170,8 @@ Module Module_Profile
                     'TITLES
                     If sourceArrayData.Length > 1 Then 'titles
                         TitlesGrid.DataBindings.Clear()
+                        ' Mono's grid, still bound, writes its last edit into the reloaded titles.
+                        TitlesGrid.SetDataBinding(Nothing, "")
                         UserData.Tables("Titles").Rows.Clear()
                         ucCount = 0
                         UserData.Tables("Titles").BeginLoadData()

@@ -245,10 +245,7 @@ Public Class MainWindowJobTests
     ''' Clicks a cell of the grid and presses Ctrl+C, as a user does, and returns the messages shown.
     ''' </summary>
     Private Shared Function CtrlCOnACell(ByVal grid As DataGrid) As List(Of String)
-        Dim cell As Drawing.Point
-        ProgramWindow.Run(Sub() cell = grid.PointToScreen(grid.GetCellBounds(0, 1).Location + New Drawing.Size(5, 5)))
-        Xdotool("mousemove " & cell.X & " " & cell.Y & " click 1")
-        Threading.Thread.Sleep(1000)
+        ClickCell(grid, 0, 1)
         Xdotool("key ctrl+c")
         Return ProgramWindow.Run(Sub()
                                      For i As Integer = 1 To 20
@@ -278,6 +275,41 @@ Public Class MainWindowJobTests
                               window.TabControl_SendMessage.SelectedIndex = 0
                               window.TabControl1.SelectedIndex = 0
                           End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Clicks a cell of the grid as a user does.
+    ''' </summary>
+    Private Shared Sub ClickCell(ByVal grid As DataGrid, ByVal row As Integer, ByVal column As Integer)
+        Dim cell As Drawing.Point
+        ProgramWindow.Run(Sub() cell = grid.PointToScreen(grid.GetCellBounds(row, column).Location + New Drawing.Size(5, 5)))
+        Xdotool("mousemove " & cell.X & " " & cell.Y & " click 1")
+        Threading.Thread.Sleep(1000)
+    End Sub
+
+    <Fact>
+    Public Sub TitlesTypedIntoTheEmptyTitlesGridAreRegisteredInOrder()
+        Dim titles As String() = {"Java Developer", "Business Analyst"}
+        ProgramWindow.Run(Sub()
+                              If UserLoggedIn Then UserLogOff()
+                              window.TabControl1.SelectedIndex = 1
+                          End Sub)
+        For i As Integer = 0 To titles.Length - 1
+            ClickCell(window.DataGrid_Titles, i, 0)
+            ' Mono's cell may show its null text with the caret in it instead of selected.
+            Xdotool("key ctrl+a")
+            Xdotool("type """ & titles(i) & """")
+            Xdotool("key Tab")
+            Xdotool("type " & i)
+            Xdotool("key Return")
+            Threading.Thread.Sleep(500)
+        Next
+        Session.Register("typist@mail.example", "secret2", True)
+        Dim store As New DataSet
+        store.ReadXml(IO.Path.Combine(Environment.GetEnvironmentVariable("HH_SERVICE_DATA"), "store.xml"))
+        Assert.Equal(titles, store.Tables("Titles").Select("Email='typist@mail.example'", "Priority").Select(Function(r) CStr(r("Title"))))
+        ' Leaving the grid ends its edit on the titles loaded again at the login.
+        ProgramWindow.Run(Sub() window.TabControl1.SelectedIndex = 0)
     End Sub
 
     <Fact>

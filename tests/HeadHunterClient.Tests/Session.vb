@@ -8,8 +8,10 @@ Public Class Session
 
     ''' <summary>
     ''' Fills the profile as a new user types it; ProfileConform is answered with the password.
+    ''' The titles are set here, with the grid unbound as the program loads them, unless the test
+    ''' has typed them into the grid.
     ''' </summary>
-    Public Shared Function Register(ByVal email As String, ByVal password As String) As List(Of String)
+    Public Shared Function Register(ByVal email As String, ByVal password As String, Optional ByVal titlesTyped As Boolean = False) As List(Of String)
         Dim window As MainView = ProgramWindow.Main
         Return ProgramWindow.Run(Sub()
                                      If UserLoggedIn Then UserLogOff()
@@ -21,9 +23,13 @@ Public Class Session
                                      window.TextBox_ProfileCity.Text = "Toronto"
                                      window.ComboBox_ProfileProvince.Text = "Ontario: Canada"
                                      window.TextBox_ProfilePostalCode.Text = "m4b1b3"
-                                     UserData.Tables("Titles").Rows.Clear()
-                                     UserData.Tables("Titles").Rows.Add(New String() {"Accountant", "1"})
-                                     UserData.Tables("Titles").Rows.Add(New String() {"Bookkeeper", "2"})
+                                     If Not titlesTyped Then
+                                         window.DataGrid_Titles.SetDataBinding(Nothing, "")
+                                         UserData.Tables("Titles").Rows.Clear()
+                                         UserData.Tables("Titles").Rows.Add(New String() {"Accountant", "1"})
+                                         UserData.Tables("Titles").Rows.Add(New String() {"Bookkeeper", "2"})
+                                         window.DataGrid_Titles.SetDataBinding(UserData, "Titles")
+                                     End If
                                      ProgramWindow.Press(window.ToolBar_Profile, "Register")
                                  End Sub, AddressOf Confirm)
     End Function
