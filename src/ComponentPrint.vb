@@ -77,8 +77,8 @@ Public Class ComponentPrint
     ''' </summary>
     Private myLabelsPerLine As Byte = 2
     ''' <summary>
-    ''' Number of pages each list row spans across; must be at least 1. The list printer lowers it
-    ''' when the columns fit on fewer pages.
+    ''' Number of pages each list row spans across; must be at least 1. The list printer uses
+    ''' fewer when the columns fit on fewer pages.
     ''' </summary>
     Private myUsePagesForLine As Byte = 1
 
@@ -216,6 +216,7 @@ Public Class ComponentPrint
         Dim x, XPosition, YPosition, maxPageWidth, maxPageHeight, RowY As Single
         Dim j, jPosition, XAll As Byte
         Dim columnsCountForPage As Integer()
+        Dim pagesForLine As Byte = myUsePagesForLine
         Dim LastPrintedColumnIndexInPage As Integer
         Dim FinishedColumnIndexInPage As Integer
 
@@ -285,9 +286,9 @@ Public Class ComponentPrint
 
         For jPosition = 1 To myUsePagesForLine - 1
             If columnsCountForPage(jPosition) = 0 Then
-                ' This overwrites the UsePagesForLine setting, so later pages and later print jobs
-                ' use the lower count.
-                myUsePagesForLine = jPosition
+                ' Fewer pages are used for this block, and the UsePagesForLine setting stays as
+                ' set, so every slice and later print job splits the columns alike.
+                pagesForLine = jPosition
                 Exit For
             End If
         Next
@@ -303,7 +304,7 @@ Public Class ComponentPrint
                 RowY = e.MarginBounds.Top + YPosition * myFont.GetHeight(e.Graphics)
                 LastPrintedColumnIndexInPage = -1
                 ' The last slice gets -1, which drawLine takes as the final column.
-                If Me.lastPrintedPageIndex < (myUsePagesForLine - 1) Then
+                If Me.lastPrintedPageIndex < (pagesForLine - 1) Then
                     LastPrintedColumnIndexInPage = columnsCountForPage(Me.lastPrintedPageIndex + 1) - 1
                 End If
 
@@ -321,7 +322,7 @@ Public Class ComponentPrint
         ' The order is all slices of one block of rows, then the next block. The row index stays
         ' advanced only after the last slice.
         Me.lastPrintedPageIndex += 1
-        If Me.lastPrintedPageIndex > (myUsePagesForLine - 1) Then
+        If Me.lastPrintedPageIndex > (pagesForLine - 1) Then
             Me.lastPrintedPageIndex = 0
         Else
             Me.lastPrintedRowIndex = saveIndex
@@ -433,6 +434,7 @@ Public Class ComponentPrint
     ''' </summary>
     Protected Overrides Sub OnBeginPrint(ByVal e As System.Drawing.Printing.PrintEventArgs)
         Me.initPrint()
+        MyBase.OnBeginPrint(e)
     End Sub
 
     ''' <summary>

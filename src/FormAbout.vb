@@ -43,11 +43,15 @@ Public Class FormAbout
             boolTheFormNotActivated = False
             ' The download below blocks the UI thread, so the form is painted first.
             Me.Refresh()
-            Dim aStream As System.IO.Stream = WebClientVersion.OpenRead("http://www.hh-vendor.example/headhunter/version.htm")
-            Dim aReader As New System.IO.StreamReader(aStream)
-            ' The whole response body becomes the link text.
-            LinkLabelVersion.Text = aReader.ReadToEnd
-            aStream.Close()
+            Try
+                Using aStream As System.IO.Stream = WebClientVersion.OpenRead("http://www.hh-vendor.example/headhunter/version.htm")
+                    Dim aReader As New System.IO.StreamReader(aStream)
+                    ' The whole response body becomes the link text.
+                    LinkLabelVersion.Text = aReader.ReadToEnd
+                End Using
+            Catch ex As Net.WebException
+                LinkLabelVersion.Text = "ERROR:" & ex.Message
+            End Try
         End If
 
     End Sub

@@ -61,6 +61,7 @@ Partial Public Class FormPrint
             ' Closes only after OK. Cancel leaves the preview open.
             Me.Close()
         End If
+        p.Dispose()
     End Sub
 
     Private Sub FormPrint_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
@@ -188,6 +189,7 @@ Partial Public Class FormPrint
             ' Refreshes only on OK, so a cancelled dialog leaves the preview unchanged.
             PrintPreviewControl1.Document = myPrintDocument
         End If
+        page.Dispose()
 
     End Sub
 End Class

@@ -10,10 +10,11 @@ Public Class Form_Settings
 
         'Add any initialization code after InitializeComponent() call
         settings = theSettings
-        ' Panel fills the form; Height includes border and title bar, hence the extra 40.
+        ' Panel fills the form; Height includes border and title bar, hence the extra 40. It is
+        ' read before the panel is docked, which sizes it to the form.
+        Me.Height = settings.Height + 40
         settings.Dock = DockStyle.Fill
         Me.Controls.Add(settings)
-        Me.Height = settings.Height + 40
     End Sub 'New
 
     Private Sub Form_Settings_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed

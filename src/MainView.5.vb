@@ -63,7 +63,8 @@ Partial Public Class MainView
     Private Sub TimerProgressAnimation_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles TimerProgressAnimation.Tick
         Me.ProgressBar1.Visible = True
         Me.ProgressBar1.Increment(15)
-        If Me.ProgressBar1.Value > 100 Then
+        ' Increment stops at the maximum, so a full bar starts again.
+        If Me.ProgressBar1.Value >= 100 Then
             Me.ProgressBar1.Value = 0
         End If
         Me.ProgressBar1.Update()
@@ -170,7 +171,7 @@ Partial Public Class MainView
                 ' Any one of address, city or postal code is enough to request a map. With none of
                 ' them the browser is blanked.
                 If address <> "" Or city <> "" Or zipCode <> "" Then
-                    webpageAddress = "http://www.mapquest.com/maps/map.adp?country=" & countryCode & "&address=" & address & "&city=" & city & "&state=" & provinceCode & "&zipcode=" & zipCode & "&addtohistory=&submit.x=35&submit.y=8&size=big"
+                    webpageAddress = "http://www.mapquest.com/maps/map.adp?country=" & countryCode & "&address=" & Uri.EscapeDataString(address) & "&city=" & Uri.EscapeDataString(city) & "&state=" & provinceCode & "&zipcode=" & Uri.EscapeDataString(zipCode) & "&addtohistory=&submit.x=35&submit.y=8&size=big"
                     If WebBrowser1.LocationURL <> webpageAddress Then
                         WebBrowser1.Navigate(webpageAddress)
                     End If
@@ -344,7 +345,8 @@ Partial Public Class MainView
         End If
         Me.ProgressBar1.Visible = True
 
-        Me.ProgressBar1.Value = e.progress
+        ' The browser reports -1 when done, and may report past 100.
+        Me.ProgressBar1.Value = Math.Max(0, Math.Min(100, e.progress))
         Me.ProgressBar1.Update()
     End Sub
 
@@ -357,7 +359,8 @@ Partial Public Class MainView
         End If
         Me.ProgressBar1.Visible = True
 
-        Me.ProgressBar1.Value = e.progress
+        ' The browser reports -1 when done, and may report past 100.
+        Me.ProgressBar1.Value = Math.Max(0, Math.Min(100, e.progress))
         Me.ProgressBar1.Update()
     End Sub
 

@@ -118,7 +118,7 @@ Module Module_DataProcessing
                     Dim iAsyncRes As IAsyncResult = ws.BeginListOfAgents(agencyID, Nothing, Nothing)
                     ' Waiting on the handle blocks the UI thread until the service replies.
                     iAsyncRes.AsyncWaitHandle.WaitOne()
-                    Dim MyAgents As Object() = ws.EndListOfAgencies(iAsyncRes)
+                    Dim MyAgents As Object() = ws.EndListOfAgents(iAsyncRes)
                     Dim AgentsEnum As IEnumerator = MyAgents.GetEnumerator
                     With ProjectData.Tables("vAgents")
                         While AgentsEnum.MoveNext
@@ -129,10 +129,10 @@ Module Module_DataProcessing
                             End If
                         End While 'loop will proced all items in myResult
                     End With
+                    .setStatus("Remote Data obtained")
                 Catch ex As Net.WebException
                     .setStatus("ERROR:" & ex.Message)
                 Finally
-                    .setStatus("Remote Data obtained")
                     .TimerProgressAnimation.Enabled = False
                     If .TabControl2.SelectedIndex = 0 Then
                         .ProgressBar1.Value = 0

@@ -139,13 +139,13 @@ Module Module_EditAgency
                 messageProcessor(myResult)
                 ' Changes are accepted only after the reply has been handled.
                 ProjectData.Tables("vCompany").AcceptChanges()
+                .setStatus("Remote Data obtained")
             Catch ex As Net.WebException
                 .setStatus("ERROR:" & ex.Message)
                 ' Restores vCompany to the last accepted state, which undoes local adds, edits and
                 ' deletes.
                 ProjectData.Tables("vCompany").RejectChanges()
             Finally
-                .setStatus("Remote Data obtained")
                 .TimerProgressAnimation.Enabled = False
                 .ProgressBar1.Value = 0
                 .ProgressBar1.Refresh()

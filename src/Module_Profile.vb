@@ -223,13 +223,16 @@ Module Module_Profile
                     UserData.Tables("Info").Rows.Add(New String() {"Password", password})
                     If UserInfo_AllowSave Then
                         .TextBox_ProfilePassword.Text = password
-                        UserData.WriteXml(mainForm.mySettings.strConfigFilePath & "\userInfo.xml")
+                        ' The file keeps the password encrypted for the current user.
+                        Dim savedData As DataSet = UserData.Copy()
+                        savedData.Tables("Info").Rows.Find("Password")(1) = Convert.ToBase64String(Security.Cryptography.ProtectedData.Protect(Text.Encoding.UTF8.GetBytes(password), Nothing, Security.Cryptography.DataProtectionScope.CurrentUser))
+                        savedData.WriteXml(mainForm.mySettings.strConfigFilePath & "\userInfo.xml")
                     End If
 
                 Finally
                     .TimerProgressAnimation.Enabled = False
                     .ProgressBar1.Visible = False
-                    .setStatus("Logged In")
+                    .setStatus(If(UserLoggedIn, "Logged In", ""))
                 End Try
             End With
 
@@ -305,6 +308,7 @@ Module Module_Profile
                 ProfileConform.oldPassword = oldPassword
             End If
             UserRegister = ProfileConform.ShowDialog()
+            ProfileConform.Dispose()
         End With
     End Function
 

@@ -149,7 +149,7 @@ Module Module_RemoteFunctions
                     ' Agents are requested only for the first agency row; column 0 is its ID.
                     asyncResult = webService.BeginListOfAgents(CInt(ProjectData.Tables("vCompany").Rows(0)(0)), Nothing, Nothing)
                     asyncResult.AsyncWaitHandle.WaitOne()
-                    objList = webService.EndListOfAgencies(asyncResult)
+                    objList = webService.EndListOfAgents(asyncResult)
 
 
 
@@ -170,6 +170,7 @@ Module Module_RemoteFunctions
                     CommonFunctions.messageProcessor("No agencies for " & Province & ", " & Country & " found.")
 
                 End If
+                .setStatus("Remote Data obtained")
 
 
             Catch e As WebException
@@ -179,21 +180,20 @@ Module Module_RemoteFunctions
             Finally
 
                 ' Runs whether or not the download failed, so the progress display is always
-                ' reset.
-                .setStatus("Remote Data obtained")
+                ' reset, the notice closed and validation attached again.
                 .TimerProgressAnimation.Enabled = False
                 .ProgressBar1.Value = 0
                 .ProgressBar1.Refresh()
                 .ProgressBar1.Visible = False
 
+                mainForm.RemoveOwnedForm(sendMessageForm)
+                sendMessageForm.Close()
+
+                AddHandler AgencyTable.ColumnChanging, AddressOf AgencyTable__ColumnChanging
+
             End Try
 
         End With
-
-        mainForm.RemoveOwnedForm(sendMessageForm)
-        sendMessageForm.Close()
-
-        AddHandler AgencyTable.ColumnChanging, AddressOf AgencyTable__ColumnChanging
 
     End Sub
 
@@ -343,7 +343,7 @@ Module Module_RemoteFunctions
 
                 ' InStr returns the position of "@", and any nonzero position counts as True, so
                 ' only agencies with an "@" in Email get a Sent row.
-                If InStr(1, CStr(e.Row("Email")), "@", CompareMethod.Text) Then
+                If Not e.Row.IsNull("Email") AndAlso InStr(1, CStr(e.Row("Email")), "@", CompareMethod.Text) Then
                     SentTable.Rows.Add(New Object() {e.Row("ID"), False})
                 End If
 
@@ -382,7 +382,7 @@ Module Module_RemoteFunctions
     Sub SentTable_RowDeleted(ByVal sender As System.Object, ByVal e As System.Data.DataRowChangeEventArgs) Handles SentTable.RowDeleted
         ' Keeps localTable in step: deleting a Sent row removes the matching listed agency.
         If localTable.Columns.Contains("CompanyID") Then
-            For Each row As DataRow In localTable.Select("CompanyID=" & e.Row("CompanyID"))
+            For Each row As DataRow In localTable.Select("CompanyID=" & e.Row("CompanyID", DataRowVersion.Original))
                 row.Delete()
             Next
         End If

@@ -105,7 +105,9 @@ Module Module_SendMessage
         cs2.HeaderText = "Sent"
         cs2.Width = 30
         cs2.AllowNull = False
-        cs2.NullValue = False
+        ' NullValue stays DBNull, as on Windows: Mono takes a value equal to NullValue for null and
+        ' writes it back as DBNull, so with False an unchecked box shows grey and saves DBNull.
+        cs2.NullValue = DBNull.Value
         cs2.ReadOnly = True
         ts1.GridColumnStyles.Add(cs2)
 
@@ -113,7 +115,7 @@ Module Module_SendMessage
         cs3.MappingName = "Send"
         cs3.HeaderText = "Send Now"
         cs3.Width = 70
-        cs3.NullValue = False
+        cs3.NullValue = DBNull.Value
         cs3.AllowNull = False
         ts1.GridColumnStyles.Add(cs3)
 
@@ -169,7 +171,7 @@ Module Module_SendMessage
                 For Each alii In .Items
                     ' Tag holds the file path; the list gets name then bytes, so entries always
                     ' come in pairs.
-                    Dim myFile As New System.IO.FileStream(alii.Tag, System.IO.FileMode.Open)
+                    Dim myFile As New System.IO.FileStream(alii.Tag, System.IO.FileMode.Open, System.IO.FileAccess.Read)
                     If myFile.CanRead Then
                         Dim fileLength As Integer = myFile.Length
                         Dim fileData(fileLength - 1) As Byte
@@ -188,12 +190,8 @@ Module Module_SendMessage
             Dim destCollection As New ArrayList
             Dim drowA As DataRow
 
-            ' Sent is set and Send cleared before the service is called, so these rows show as
-            ' sent whatever the outcome.
             For Each drowA In localTable.Select("Send=true")
                 destCollection.Add(drowA.Item("CompanyID"))
-                drowA.Item("Sent") = True
-                drowA.Item("Send") = False
             Next
 
             attachmentCollection.TrimToSize()
@@ -215,9 +213,18 @@ Module Module_SendMessage
 
                     Dim Arai As Object()
 
-                    Arai = xwsObject.EndListOfAgencies(result)
+                    Arai = xwsObject.EndSendMessage(result)
 
                     Call messageProcessor(Arai)
+                    .setStatus("Remote Data obtained")
+
+                    ' Sent is set and Send cleared only once the service has taken the message.
+                    If InStr(Arai(0).ToString, "ERROR:", CompareMethod.Text) = 0 Then
+                        For Each drowA In localTable.Select("Send=true")
+                            drowA.Item("Sent") = True
+                            drowA.Item("Send") = False
+                        Next
+                    End If
 
                     Call messageProcessor("DONATE:")
 
@@ -225,21 +232,20 @@ Module Module_SendMessage
                     .setStatus("ERROR:" & exc.Message())
 
                 Finally
-                    .setStatus("Remote Data obtained")
 
                     .TimerProgressAnimation.Enabled = False
                     .ProgressBar1.Value = 0
                     .ProgressBar1.Refresh()
                     .ProgressBar1.Visible = False
+
+                    mainForm.RemoveOwnedForm(sendingForm)
+                    sendingForm.Close()
+                    sendingForm.Dispose()
                 End Try
 
             End With
 
         End With
-
-        mainForm.RemoveOwnedForm(sendingForm)
-        sendingForm.Close()
-        sendingForm.Dispose()
 
     End Sub
 
@@ -267,6 +273,11 @@ Module Module_SendMessage
 
     Friend Sub refreshLocalTable()
 
+        ' Mono's grid, still editing a cell, fails on the rows added below and then takes no more
+        ' clicks, so it is unbound meanwhile.
+        Dim view As Object = mainForm.DataGrid_To.DataSource
+        mainForm.DataGrid_To.SetDataBinding(Nothing, "")
+
         ' Clear keeps the columns but drops every row and every Send choice.
         localTable.Clear()
 
@@ -283,6 +294,7 @@ Module Module_SendMessage
                                                  , drowCompany.GetChildRows("SentTableRelation")(0)("Sent"), False})
         Next
 
+        mainForm.DataGrid_To.SetDataBinding(view, "")
     End Sub
 
     ''' <summary>

@@ -25,9 +25,9 @@ Public Class ProfileConform
 
     Private Sub ProfileConform_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        ' Only the owner's size is used; the owner's Top and Left are not added.
-        Me.Top = Me.Owner.Height / 2 - Me.Height / 2
-        Me.Left = Me.Owner.Width / 2 - Me.Width / 2
+        ' Centred over the owner.
+        Me.Top = Me.Owner.Top + Me.Owner.Height / 2 - Me.Height / 2
+        Me.Left = Me.Owner.Left + Me.Owner.Width / 2 - Me.Width / 2
 
         Call AddCustomDataTableStyle()
 

@@ -45,6 +45,13 @@ Public Class MainWindowJobTests
         ProgramWindow.Run(Sub() window.MenuItem_Settings.PerformClick())
         Dim form As Form_Settings = ProgramWindow.Find(Of Form_Settings)()
         ProgramWindow.Run(Sub()
+                              ' The settings panel is drawn 312 high; the form adds its frame.
+                              Assert.Equal(312 + 40, form.Height)
+                              ' A setting changed elsewhere shows in the open window.
+                              window.CheckBox_ProfileSavePassword.Checked = True
+                              Assert.Equal("Yes", SettingBox(form, "Save password").Text)
+                              window.CheckBox_ProfileSavePassword.Checked = False
+                              Assert.Equal("No", SettingBox(form, "Save password").Text)
                               Dim headings As String() = Controls(form.settings.Panel1).OfType(Of Label).Select(Function(l) l.Text).ToArray()
                               Assert.Contains("Location", headings)
                               Assert.Contains("Application", headings)
@@ -92,7 +99,7 @@ Public Class MainWindowJobTests
                               Assert.Equal("Yes", window.mySettings("Save password"))
                           End Sub)
         Session.Start()
-        Assert.True(IO.File.Exists(IO.Path.Combine(Application.StartupPath, "userInfo.xml")))
+        Assert.DoesNotContain(Session.Password, IO.File.ReadAllText(IO.Path.Combine(Application.StartupPath, "userInfo.xml")))
         ProgramWindow.Run(Sub()
                               UserLogOff()
                               window.TextBox_ProfileLogin.Text = ""
@@ -126,7 +133,7 @@ Public Class MainWindowJobTests
                               window.TreeView_Agencies.SelectedNode = ProgramWindow.AgencyNode("Northern Staffing Partners")
                               window.TabControl2.SelectedIndex = 1
                               Dim map As String = window.WebBrowser1.LocationURL
-                              Assert.StartsWith("http://www.mapquest.com/maps/map.adp?country=CA&address=100 King Street West&city=Toronto&state=ON&zipcode=M5X1A9", map)
+                              Assert.StartsWith("http://www.mapquest.com/maps/map.adp?country=CA&address=100%20King%20Street%20West&city=Toronto&state=ON&zipcode=M5X1A9", map)
                               ProgramWindow.Press(window.ToolBar2, "Refresh Map")
                               Assert.Equal(map, window.WebBrowser1.Text)
                               ProgramWindow.Press(window.ToolBar2, "Open Map in External Browser")
@@ -173,6 +180,12 @@ Public Class MainWindowJobTests
         Session.Start()
         Dim checkedRows As Func(Of Integer) = Function() localTable.Select("Send=true").Length
         Dim unsent As Func(Of Integer) = Function() localTable.Select("Sent=false").Select(Function(r) CStr(r("Email"))).Distinct().Count()
+        ' An address picked in the Send to grid before the reload below.
+        ProgramWindow.Run(Sub()
+                              window.TabControl1.SelectedIndex = 2
+                              window.TabControl_SendMessage.SelectedIndex = 1
+                          End Sub)
+        ClickCell(window.DataGrid_To, 0, 1)
         ProgramWindow.Run(Sub()
                               window.MenuItemRefresh.PerformClick()
                               window.MenuItem_SelectAllAgencies.PerformClick()
@@ -202,6 +215,16 @@ Public Class MainWindowJobTests
                               window.MenuItem_SendCopyOfmessage.PerformClick()
                               Assert.Equal(Not copy, window.MenuItem_SendCopyOfmessage.Checked)
                               window.MenuItem_SendCopyOfmessage.PerformClick()
+                              window.TabControl1.SelectedIndex = 2
+                              window.TabControl_SendMessage.SelectedIndex = 1
+                          End Sub)
+        ' A Send Now box clicked once to pick its cell and once to check it, then left, is checked.
+        ClickCell(window.DataGrid_To, 0, 3)
+        ClickCell(window.DataGrid_To, 0, 3)
+        ClickCell(window.DataGrid_To, 1, 0)
+        ProgramWindow.Run(Sub()
+                              Assert.Equal(1, checkedRows())
+                              window.MenuItem_noneAgencies.PerformClick()
                           End Sub)
 
         Dim attachment As String = IO.Path.Combine(IO.Path.GetTempPath(), "resume.doc")

@@ -134,8 +134,19 @@ Public Class PrintTests
     Public Sub AListLineSpreadsOverThePagesSetForIt()
         Dim document As New ComponentPrint
         document.table = Table(3, New String("W"c, 60))
+        Dim begun As Integer = 0
+        AddHandler document.BeginPrint, Sub() begun += 1
         Assert.Equal(1, Preview(document).Length)
+        Assert.Equal(1, begun)
         document.UsePagesForLine = 2
+        Assert.Equal(2, Preview(document).Length)
+        ' Three pages set: a landscape page fits the line, and the portrait print after it still
+        ' spreads it over the two it needs.
+        document.table = Table(3, New String("W"c, 30))
+        document.UsePagesForLine = 3
+        document.DefaultPageSettings.Landscape = True
+        Assert.Equal(1, Preview(document).Length)
+        document.DefaultPageSettings.Landscape = False
         Assert.Equal(2, Preview(document).Length)
     End Sub
 

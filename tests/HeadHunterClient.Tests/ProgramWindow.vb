@@ -63,6 +63,19 @@ Public Class ProgramWindow
     End Function
 
     ''' <summary>
+    ''' Takes the steps with the network down: web requests go to a closed port of this machine.
+    ''' </summary>
+    Public Shared Sub Offline(ByVal steps As Action)
+        Dim proxy As Net.IWebProxy = Net.WebRequest.DefaultWebProxy
+        Net.WebRequest.DefaultWebProxy = New Net.WebProxy("http://127.0.0.1:9")
+        Try
+            steps()
+        Finally
+            Net.WebRequest.DefaultWebProxy = proxy
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Presses the toolbar button with this tag, as a click on it does.
     ''' </summary>
     Public Shared Sub Press(ByVal bar As ToolBar, ByVal tag As String)

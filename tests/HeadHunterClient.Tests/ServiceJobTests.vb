@@ -68,6 +68,14 @@ Public Class ServiceJobTests
                               Assert.NotNull(ProgramWindow.AgencyNode("Hamilton Harbour Jobs"))
                               Assert.Null(ProgramWindow.AgencyNode("Lakeshore Temps"))
                               Assert.Contains("city: St. Thomas", ProgramWindow.AgencyNode("Forest City Careers").Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
+                              agencies.Select("CompanyName='Forest City Careers'")(0)("City") = "London"
+                              ProgramWindow.Press(window.ToolBar4, "apply")
+                          End Sub)
+        changes = ProgramWindow.Find(Of Form_ShowChanges)()
+        ProgramWindow.Offline(Sub() ProgramWindow.Run(Sub() changes.Button2.PerformClick()))
+        ProgramWindow.Run(Sub()
+                              Assert.StartsWith("ERROR:", window.Label1.Text)
+                              Assert.Equal("St. Thomas", agencies.Select("CompanyName='Forest City Careers'")(0)("City"))
                           End Sub)
     End Sub
 
@@ -134,8 +142,19 @@ Public Class ServiceJobTests
                                                                     row("Send") = True
                                                                     chosen.Add(row("CompanyID"))
                                                                 Next
-                                                                ProgramWindow.Press(window.ToolBar_SendMessage, "send")
                                                             End Sub)
+        ProgramWindow.Offline(Sub() ProgramWindow.Run(Sub() ProgramWindow.Press(window.ToolBar_SendMessage, "send")))
+        ProgramWindow.Run(Sub()
+                              Assert.StartsWith("ERROR:", window.Label1.Text)
+                              For Each id As Object In chosen
+                                  Assert.True(CBool(localTable.Rows.Find(id)("Send")))
+                                  Assert.False(CBool(localTable.Rows.Find(id)("Sent")))
+                              Next
+                          End Sub)
+        ' The attachment is sent while another program has it open for reading.
+        Using reader As New IO.FileStream(attachment, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.Read)
+            messages = ProgramWindow.Run(Sub() ProgramWindow.Press(window.ToolBar_SendMessage, "send"))
+        End Using
         Assert.Contains("Your message has been sent to 2 agencies.", messages)
         ' One message to each agency, and the copy to the user that the menu checks at first.
         Assert.Equal(before + 3, IO.Directory.GetFiles(outbox).Length)
@@ -157,17 +176,27 @@ Public Class ServiceJobTests
         Assert.Equal(New String() {"ERROR: You are trying to send an empty message."}, messages)
     End Sub
 
-    <Fact>
-    Public Sub AboutShowsTheVersionPage()
+    ''' <summary>
+    ''' Opens Help > About and returns the version text it shows once its check has ended.
+    ''' </summary>
+    Private Function AboutVersion() As String
         ProgramWindow.Run(Sub() window.MenuItem_About.PerformClick())
         Dim about As FormAbout = ProgramWindow.Find(Of FormAbout)()
         Dim text As String = ""
         For i As Integer = 1 To 50
             ProgramWindow.Run(Sub() text = about.LinkLabelVersion.Text)
-            If text.Contains("latest version") Then Exit For
+            If text <> "checking..." Then Exit For
             Threading.Thread.Sleep(100)
         Next
-        Assert.Contains("HeadHunter 1.0.0.0 is the latest version", text)
         ProgramWindow.Run(Sub() about.Close())
+        Return text
+    End Function
+
+    <Fact>
+    Public Sub AboutShowsTheVersionPage()
+        Assert.Contains("HeadHunter 1.0.0.0 is the latest version", AboutVersion())
+        Dim offline As String = ""
+        ProgramWindow.Offline(Sub() offline = AboutVersion())
+        Assert.StartsWith("ERROR:", offline)
     End Sub
 End Class

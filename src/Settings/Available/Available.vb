@@ -176,7 +176,14 @@ End Class
                             If UserData.Tables.Contains("Info") Then
                                 For Each tmpRow As DataRow In UserData.Tables("Info").Rows
                                     If tmpRow(0) = "Email" AndAlso Not tmpRow.IsNull(1) Then .TextBox_ProfileLogin.Text = tmpRow(1)
-                                    If tmpRow(0) = "Password" AndAlso Not tmpRow.IsNull(1) Then .TextBox_ProfilePassword.Text = tmpRow(1)
+                                    If tmpRow(0) = "Password" AndAlso Not tmpRow.IsNull(1) Then
+                                        ' Saved encrypted for the current user; a file saved before that holds it as typed.
+                                        Try
+                                            .TextBox_ProfilePassword.Text = Text.Encoding.UTF8.GetString(Security.Cryptography.ProtectedData.Unprotect(Convert.FromBase64String(tmpRow(1)), Nothing, Security.Cryptography.DataProtectionScope.CurrentUser))
+                                        Catch ex As Exception
+                                            .TextBox_ProfilePassword.Text = tmpRow(1)
+                                        End Try
+                                    End If
                                 Next
                             End If
                             If UserData.Tables.Contains("Titles") Then _

@@ -121,9 +121,6 @@ Namespace Settings.Types
 
         Public Sub selectValue(ByVal val As String)
 
-            ' Stores val even when it is not among theValues.
-            MyBase.value = val
-
             If val <> MyBase.theValue Then
                 Dim i As Integer
                 For i = 0 To theValues.Length - 1
@@ -133,6 +130,9 @@ Namespace Settings.Types
                     End If
                 Next
             End If
+
+            ' Stores val even when it is not among theValues.
+            MyBase.value = val
         End Sub
 
         Dim selIndex As Integer = 0
