@@ -189,8 +189,9 @@ Module Module_SendMessage
 
             Dim destCollection As New ArrayList
             Dim drowA As DataRow
+            Dim chosenRows As DataRow() = localTable.Select("Send=true")
 
-            For Each drowA In localTable.Select("Send=true")
+            For Each drowA In chosenRows
                 destCollection.Add(drowA.Item("CompanyID"))
             Next
 
@@ -220,7 +221,7 @@ Module Module_SendMessage
 
                     ' Sent is set and Send cleared only once the service has taken the message.
                     If InStr(Arai(0).ToString, "ERROR:", CompareMethod.Text) = 0 Then
-                        For Each drowA In localTable.Select("Send=true")
+                        For Each drowA In chosenRows
                             drowA.Item("Sent") = True
                             drowA.Item("Send") = False
                         Next
