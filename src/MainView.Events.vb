@@ -6,14 +6,6 @@ Imports System.IO
 Partial Public Class MainView
     Inherits System.Windows.Forms.Form
 
-    '' INIT time flags
-
-    '' Settings variables
-
-#Region " Windows Form Designer generated code "
-
-#End Region
-
     Private Sub MainView_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
         '' when the form is shown for the first time this part gets executed
         If Me.boolTheFormNotActivated And Me.boolNotInCheckingInternetConnection Then

@@ -3,8 +3,6 @@ Imports System.Security.Cryptography
 Partial Public Class MainView
     Inherits System.Windows.Forms.Form
 
-#Region " Windows Form Designer generated code "
-
     ''' <summary>
     ''' Windows Forms and the ActiveX browser controls need a single-threaded apartment, so the
     ''' AxWebBrowser fields fail to work without STAThread.
@@ -18,7 +16,6 @@ Partial Public Class MainView
         ' ends the application.
         System.Windows.Forms.Application.Run(New MainView)
     End Sub
-#End Region
 
     ''' <summary>
     ''' Unlike the other controls this field is Public, so code outside the assembly can reach it,
