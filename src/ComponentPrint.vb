@@ -18,7 +18,7 @@ Public Class ComponentPrint
 
         'Required for Windows.Forms Class Composition Designer support
         Container.Add(Me)
-        Me.InaitializePrintController()
+        Me.InitializePrintController()
     End Sub
 
     Public Sub New()
@@ -26,7 +26,7 @@ Public Class ComponentPrint
         ' This call is required by the Component Designer.
         InitializeComponent()
         ' Add any initialization after the InitializeComponent() call
-        Me.InaitializePrintController()
+        Me.InitializePrintController()
     End Sub
 
     'Required by the Component Designer
@@ -50,7 +50,7 @@ Public Class ComponentPrint
 
 #End Region
 
-    Private Sub InaitializePrintController()
+    Private Sub InitializePrintController()
         ' With a PreviewPrintController, Print renders the pages for preview instead of sending
         ' them to a printer.
         Me.PrintController = New System.Drawing.Printing.PreviewPrintController

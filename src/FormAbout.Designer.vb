@@ -14,13 +14,13 @@ Partial Class FormAbout
     'Required by the Windows Form Designer
     Private components As System.ComponentModel.IContainer
 
-    Friend WithEvents LinkLabel1 As System.Windows.Forms.LinkLabel
+    Friend WithEvents LinkLabelEmail As System.Windows.Forms.LinkLabel
     Friend WithEvents Label5 As System.Windows.Forms.Label
     Friend WithEvents LabelVersion As System.Windows.Forms.Label
     Friend WithEvents WebClientVersion As System.Net.WebClient
     Friend WithEvents LinkLabelVersion As System.Windows.Forms.LinkLabel
     Friend WithEvents Label2 As System.Windows.Forms.Label
-    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents Button_OK As System.Windows.Forms.Button
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
 
@@ -32,8 +32,8 @@ Partial Class FormAbout
         Me.Label2 = New System.Windows.Forms.Label
         Me.LinkLabelVersion = New System.Windows.Forms.LinkLabel
         Me.Label5 = New System.Windows.Forms.Label
-        Me.LinkLabel1 = New System.Windows.Forms.LinkLabel
-        Me.Button1 = New System.Windows.Forms.Button
+        Me.LinkLabelEmail = New System.Windows.Forms.LinkLabel
+        Me.Button_OK = New System.Windows.Forms.Button
         Me.WebClientVersion = New System.Net.WebClient
         CType(Me.PictureBox1, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
@@ -88,30 +88,30 @@ Partial Class FormAbout
         Me.Label5.TabIndex = 5
         Me.Label5.Text = "Contact:"
         '
-        'LinkLabel1
+        'LinkLabelEmail
         '
-        Me.LinkLabel1.Location = New System.Drawing.Point(136, 116)
-        Me.LinkLabel1.Name = "LinkLabel1"
-        Me.LinkLabel1.Size = New System.Drawing.Size(224, 16)
-        Me.LinkLabel1.TabIndex = 6
-        Me.LinkLabel1.TabStop = True
-        Me.LinkLabel1.Text = "headhunter@hh-vendor.example"
+        Me.LinkLabelEmail.Location = New System.Drawing.Point(136, 116)
+        Me.LinkLabelEmail.Name = "LinkLabelEmail"
+        Me.LinkLabelEmail.Size = New System.Drawing.Size(224, 16)
+        Me.LinkLabelEmail.TabIndex = 6
+        Me.LinkLabelEmail.TabStop = True
+        Me.LinkLabelEmail.Text = "headhunter@hh-vendor.example"
         '
-        'Button1
+        'Button_OK
         '
-        Me.Button1.DialogResult = System.Windows.Forms.DialogResult.OK
-        Me.Button1.Location = New System.Drawing.Point(284, 144)
-        Me.Button1.Name = "Button1"
-        Me.Button1.Size = New System.Drawing.Size(76, 24)
-        Me.Button1.TabIndex = 7
-        Me.Button1.Text = "OK"
+        Me.Button_OK.DialogResult = System.Windows.Forms.DialogResult.OK
+        Me.Button_OK.Location = New System.Drawing.Point(284, 144)
+        Me.Button_OK.Name = "Button_OK"
+        Me.Button_OK.Size = New System.Drawing.Size(76, 24)
+        Me.Button_OK.TabIndex = 7
+        Me.Button_OK.Text = "OK"
         '
         'FormAbout
         '
-        Me.AcceptButton = Me.Button1
+        Me.AcceptButton = Me.Button_OK
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
         Me.ClientSize = New System.Drawing.Size(376, 180)
-        Me.Controls.AddRange(New System.Windows.Forms.Control() {Me.Button1, Me.LinkLabel1, Me.Label5, Me.LinkLabelVersion, Me.Label2, Me.LabelVersion, Me.Label1, Me.PictureBox1})
+        Me.Controls.AddRange(New System.Windows.Forms.Control() {Me.Button_OK, Me.LinkLabelEmail, Me.Label5, Me.LinkLabelVersion, Me.Label2, Me.LabelVersion, Me.Label1, Me.PictureBox1})
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
         Me.MaximizeBox = False
         Me.MinimizeBox = False

@@ -12,7 +12,7 @@ Public Class FormAbout
 
     Friend mainForm As MainView
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+    Private Sub Button_OK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_OK.Click
         Me.Close()
     End Sub
 
@@ -29,7 +29,7 @@ Public Class FormAbout
         Me.Close()
     End Sub
 
-    Private Sub LinkLabel1_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
+    Private Sub LinkLabelEmail_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabelEmail.LinkClicked
         mainForm.WebBrowserOnline.Navigate("mailto:headhunter@hh-vendor.example")
         Me.Close()
     End Sub

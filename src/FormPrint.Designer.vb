@@ -30,7 +30,7 @@ Partial Class FormPrint
     Friend WithEvents Label3 As System.Windows.Forms.Label
     Friend WithEvents Button_Font As System.Windows.Forms.Button
     Friend WithEvents ImageList1 As System.Windows.Forms.ImageList
-    Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox_Print As System.Windows.Forms.PictureBox
     Friend WithEvents GroupBox_Labels As System.Windows.Forms.GroupBox
     Friend WithEvents NumericUpDown_perLine As System.Windows.Forms.NumericUpDown
     Friend WithEvents TextBox_Province As System.Windows.Forms.TextBox
@@ -71,7 +71,7 @@ Partial Class FormPrint
         Me.Button_Font = New System.Windows.Forms.Button
         Me.Button_PaperSettings = New System.Windows.Forms.Button
         Me.GroupBox_PrintToPrinter = New System.Windows.Forms.GroupBox
-        Me.PictureBox1 = New System.Windows.Forms.PictureBox
+        Me.PictureBox_Print = New System.Windows.Forms.PictureBox
         Me.ImageList1 = New System.Windows.Forms.ImageList(Me.components)
         Me.Panel1.SuspendLayout()
         Me.Panel2.SuspendLayout()
@@ -84,7 +84,7 @@ Partial Class FormPrint
         CType(Me.NumericUpDown_Zoom, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.NumericUpDown_Horizontal, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.NumericUpDown_Vertical, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.PictureBox1, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.PictureBox_Print, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
         '
         'Panel1
@@ -284,7 +284,7 @@ Partial Class FormPrint
         '
         'GroupBox_PrintToPrinter
         '
-        Me.GroupBox_PrintToPrinter.Controls.AddRange(New System.Windows.Forms.Control() {Me.PictureBox1})
+        Me.GroupBox_PrintToPrinter.Controls.AddRange(New System.Windows.Forms.Control() {Me.PictureBox_Print})
         Me.GroupBox_PrintToPrinter.Dock = System.Windows.Forms.DockStyle.Bottom
         Me.GroupBox_PrintToPrinter.Location = New System.Drawing.Point(0, 393)
         Me.GroupBox_PrintToPrinter.Name = "GroupBox_PrintToPrinter"
@@ -293,15 +293,15 @@ Partial Class FormPrint
         Me.GroupBox_PrintToPrinter.TabStop = False
         Me.GroupBox_PrintToPrinter.Text = "Print to printer"
         '
-        'PictureBox1
+        'PictureBox_Print
         '
-        Me.PictureBox1.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
-        Me.PictureBox1.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.PictureBox1.Location = New System.Drawing.Point(68, 20)
-        Me.PictureBox1.Name = "PictureBox1"
-        Me.PictureBox1.Size = New System.Drawing.Size(48, 48)
-        Me.PictureBox1.TabIndex = 0
-        Me.PictureBox1.TabStop = False
+        Me.PictureBox_Print.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.PictureBox_Print.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.PictureBox_Print.Location = New System.Drawing.Point(68, 20)
+        Me.PictureBox_Print.Name = "PictureBox_Print"
+        Me.PictureBox_Print.Size = New System.Drawing.Size(48, 48)
+        Me.PictureBox_Print.TabIndex = 0
+        Me.PictureBox_Print.TabStop = False
         '
         'ImageList1
         '
@@ -345,7 +345,7 @@ Partial Class FormPrint
         CType(Me.NumericUpDown_Zoom, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.NumericUpDown_Horizontal, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.NumericUpDown_Vertical, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.PictureBox1, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.PictureBox_Print, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)
 
     End Sub

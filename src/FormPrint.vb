@@ -40,7 +40,7 @@ Partial Public Class FormPrint
 
     End Sub
 
-    Private Sub PictureBox1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox1.Click
+    Private Sub PictureBox_Print_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox_Print.Click
         Dim p As New PrintDialog
 
         p.AllowSelection = False

@@ -15,7 +15,7 @@ Partial Class FormWelcome
     'Richiesto da Progettazione Windows Form
     Private components As System.ComponentModel.IContainer
 
-    Friend WithEvents CheckBox1 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox_ShowAtStartup As System.Windows.Forms.CheckBox
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
     Friend WithEvents Panel1 As System.Windows.Forms.Panel
@@ -27,7 +27,7 @@ Partial Class FormWelcome
         Me.PictureBox1 = New System.Windows.Forms.PictureBox
         Me.Label1 = New System.Windows.Forms.Label
         Me.Panel1 = New System.Windows.Forms.Panel
-        Me.CheckBox1 = New System.Windows.Forms.CheckBox
+        Me.CheckBox_ShowAtStartup = New System.Windows.Forms.CheckBox
         Me.ButtonEnter = New System.Windows.Forms.Button
         CType(Me.PictureBox1, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
@@ -56,15 +56,15 @@ Partial Class FormWelcome
         Me.Panel1.Size = New System.Drawing.Size(452, 60)
         Me.Panel1.TabIndex = 2
         '
-        'CheckBox1
+        'CheckBox_ShowAtStartup
         '
-        Me.CheckBox1.Checked = True
-        Me.CheckBox1.CheckState = System.Windows.Forms.CheckState.Checked
-        Me.CheckBox1.Location = New System.Drawing.Point(12, 144)
-        Me.CheckBox1.Name = "CheckBox1"
-        Me.CheckBox1.Size = New System.Drawing.Size(300, 24)
-        Me.CheckBox1.TabIndex = 3
-        Me.CheckBox1.Text = "Show this dialog at startup"
+        Me.CheckBox_ShowAtStartup.Checked = True
+        Me.CheckBox_ShowAtStartup.CheckState = System.Windows.Forms.CheckState.Checked
+        Me.CheckBox_ShowAtStartup.Location = New System.Drawing.Point(12, 144)
+        Me.CheckBox_ShowAtStartup.Name = "CheckBox_ShowAtStartup"
+        Me.CheckBox_ShowAtStartup.Size = New System.Drawing.Size(300, 24)
+        Me.CheckBox_ShowAtStartup.TabIndex = 3
+        Me.CheckBox_ShowAtStartup.Text = "Show this dialog at startup"
         '
         'ButtonEnter
         '
@@ -79,7 +79,7 @@ Partial Class FormWelcome
         Me.AcceptButton = Me.ButtonEnter
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
         Me.ClientSize = New System.Drawing.Size(476, 180)
-        Me.Controls.AddRange(New System.Windows.Forms.Control() {Me.ButtonEnter, Me.CheckBox1, Me.Panel1, Me.Label1, Me.PictureBox1})
+        Me.Controls.AddRange(New System.Windows.Forms.Control() {Me.ButtonEnter, Me.CheckBox_ShowAtStartup, Me.Panel1, Me.Label1, Me.PictureBox1})
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
         Me.MaximizeBox = False
         Me.MinimizeBox = False

@@ -25,11 +25,11 @@ Partial Public Class FormWelcome
         Me.Close()
     End Sub
 
-    Private Sub CheckBox1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox1.CheckedChanged
+    Private Sub CheckBox_ShowAtStartup_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_ShowAtStartup.CheckedChanged
         ' mySettings is Nothing when the parameterless constructor was used. The checkbox then
         ' changes nothing.
         If Not mySettings Is Nothing Then
-            If CheckBox1.Checked Then
+            If CheckBox_ShowAtStartup.Checked Then
                 ' Case-insensitive, so any casing of "yes" is left as stored. "No" is written on
                 ' every uncheck.
                 If Not (UCase(mySettings("Show `Welcome` dialog")) = "YES") Then

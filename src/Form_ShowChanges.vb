@@ -30,62 +30,62 @@ Public Class Form_ShowChanges
         If Not deletedTBLoriginal Is Nothing Then
             ' Select skips deleted rows by default, so the Deleted row state must be asked for
             ' explicitly.
-            Dim tddrs() As DataRow = deletedTBLoriginal.Select(Nothing, Nothing, DataViewRowState.Deleted)
-            Dim tdc As DataColumn
-            For Each tdc In deletedTBLoriginal.Columns
+            Dim deletedRows() As DataRow = deletedTBLoriginal.Select(Nothing, Nothing, DataViewRowState.Deleted)
+            Dim column As DataColumn
+            For Each column In deletedTBLoriginal.Columns
                 ' Columns are added by name only, so every column in the copy is a String column.
-                Me.deletedTBL.Columns.Add(tdc.ColumnName)
+                Me.deletedTBL.Columns.Add(column.ColumnName)
             Next
-            For Each deletedRow As DataRow In tddrs
+            For Each deletedRow As DataRow In deletedRows
                 ' Each empty row is added first and then filled through the last index, which is
                 ' that new row.
                 Me.deletedTBL.Rows.Add(New Object() {})
-                For Each tdc In deletedTBLoriginal.Columns
+                For Each column In deletedTBLoriginal.Columns
                     ' Only the Original version can be read here; reading a deleted row's default
                     ' version throws.
-                    Me.deletedTBL.Rows(Me.deletedTBL.Rows.Count - 1)(tdc.ColumnName) = deletedRow(tdc, DataRowVersion.Original)
+                    Me.deletedTBL.Rows(Me.deletedTBL.Rows.Count - 1)(column.ColumnName) = deletedRow(column, DataRowVersion.Original)
                 Next
                 Console.WriteLine()
             Next
-            DataGrid3.SetDataBinding(Me.deletedTBL, "")
+            DataGrid_Deleted.SetDataBinding(Me.deletedTBL, "")
             ' Each grid gets its own style instance from a fresh call.
-            DataGrid3.TableStyles.Add(CustomDataTableStyle)
+            DataGrid_Deleted.TableStyles.Add(CustomDataTableStyle)
         End If
 
-        DataGrid1.SetDataBinding(addedTBL, "")
-        DataGrid2.SetDataBinding(modifiedTBL, "")
-        DataGrid1.TableStyles.Add(CustomDataTableStyle)
-        DataGrid2.TableStyles.Add(CustomDataTableStyle)
+        DataGrid_Added.SetDataBinding(addedTBL, "")
+        DataGrid_Modified.SetDataBinding(modifiedTBL, "")
+        DataGrid_Added.TableStyles.Add(CustomDataTableStyle)
+        DataGrid_Modified.TableStyles.Add(CustomDataTableStyle)
         ' Counts the visible grids. There are at most three decrements, so the Byte cannot
         ' underflow.
         Dim dgCounter As Byte = 3
         'Set visibility and size
-        If DataGrid1.VisibleRowCount = 0 Then
-            DataGrid1.Visible = False
+        If DataGrid_Added.VisibleRowCount = 0 Then
+            DataGrid_Added.Visible = False
             dgCounter -= CType(1, Byte)
         Else
             ' Only added and modified rows are checked; the deleted copy carries no row errors.
             checkErrors(addedTBL)
         End If
 
-        If DataGrid2.VisibleRowCount = 0 Then
-            DataGrid2.Visible = False
+        If DataGrid_Modified.VisibleRowCount = 0 Then
+            DataGrid_Modified.Visible = False
             dgCounter -= CType(1, Byte)
         Else
             checkErrors(modifiedTBL)
         End If
 
-        If DataGrid3.VisibleRowCount = 0 Then
-            DataGrid3.Visible = False
+        If DataGrid_Deleted.VisibleRowCount = 0 Then
+            DataGrid_Deleted.Visible = False
             dgCounter -= CType(1, Byte)
         End If
 
         If dgCounter > 0 Then
             ' Divides the 360 pixels of three 120-pixel grids among the visible ones. Two grids
             ' get 180 each, one gets 360. With none visible, heights stay as designed.
-            DataGrid1.Height = CType(360 / dgCounter, Integer)
-            DataGrid2.Height = DataGrid1.Height
-            DataGrid3.Height = DataGrid1.Height
+            DataGrid_Added.Height = CType(360 / dgCounter, Integer)
+            DataGrid_Modified.Height = DataGrid_Added.Height
+            DataGrid_Deleted.Height = DataGrid_Added.Height
         End If
 
     End Sub
@@ -94,7 +94,7 @@ Public Class Form_ShowChanges
         If aTable.HasErrors Then
             messageProcessor("You are trying to submit data wit errors. Please go back and correct them first.")
             ' Disabling Continue is the only thing that blocks submitting rows with errors.
-            Button2.Enabled = False
+            Button_Continue.Enabled = False
         End If
     End Sub
 
@@ -189,24 +189,24 @@ Public Class Form_ShowChanges
         Return datagridTableStyle1
     End Function
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+    Private Sub Button_Back_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_Back.Click
         mainForm.RemoveOwnedForm(Me)
         Me.Close()
     End Sub
 
-    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
+    Private Sub Button_Reset_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_Reset.Click
         ' Reverts every pending add, change and delete in the shared table, not only the rows
         ' shown.
         ProjectData.Tables("vCompany").RejectChanges()
-        mainForm.ToolBar4.Buttons(0).Enabled = False
-        Button1_Click(Nothing, Nothing)
+        mainForm.ToolBar_EditAgency.Buttons(0).Enabled = False
+        Button_Back_Click(Nothing, Nothing)
     End Sub
 
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+    Private Sub Button_Continue_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_Continue.Click
         If MsgBox("This changes will be visible to all the HeadHunter users." + Microsoft.VisualBasic.Chr(10) + "Do you want to proceed?", MsgBoxStyle.YesNo, "?") = MsgBoxResult.Yes Then
             ' Deleted rows are sent as the copy holding original values.
             sendChanges(addedTBL, modifiedTBL, deletedTBL)
-            Button1_Click(Nothing, Nothing)
+            Button_Back_Click(Nothing, Nothing)
         End If
     End Sub
 End Class

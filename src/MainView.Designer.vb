@@ -10,21 +10,21 @@ Partial Public Class MainView
         Me.PanelStatus = New System.Windows.Forms.Panel()
         Me.PanelStatusAndProgress = New System.Windows.Forms.Panel()
         Me.ProgressBar1 = New System.Windows.Forms.ProgressBar()
-        Me.Label1 = New System.Windows.Forms.Label()
+        Me.Label_Status = New System.Windows.Forms.Label()
         Me.WebBrowserAds = New AxSHDocVw.AxWebBrowser()
         Me.TimerProgressAnimation = New System.Windows.Forms.Timer(Me.components)
         Me.PanelTop = New System.Windows.Forms.Panel()
-        Me.ToolBar1 = New System.Windows.Forms.ToolBar()
+        Me.ToolBar_Main = New System.Windows.Forms.ToolBar()
         Me.ToolBarButtonReload = New System.Windows.Forms.ToolBarButton()
         Me.ToolBarButton1 = New System.Windows.Forms.ToolBarButton()
         Me.ImageList1 = New System.Windows.Forms.ImageList(Me.components)
         Me.PanelMain = New System.Windows.Forms.Panel()
         Me.TabControl1 = New System.Windows.Forms.TabControl()
         Me.TabPageAgencies = New System.Windows.Forms.TabPage()
-        Me.TabControl2 = New System.Windows.Forms.TabControl()
+        Me.TabControl_Agency = New System.Windows.Forms.TabControl()
         Me.TabPageAgents = New System.Windows.Forms.TabPage()
         Me.PanelAgentList = New System.Windows.Forms.Panel()
-        Me.ListView1 = New System.Windows.Forms.ListView()
+        Me.ListView_Agents = New System.Windows.Forms.ListView()
         Me.ColumnHeader1 = New System.Windows.Forms.ColumnHeader()
         Me.ColumnHeader2 = New System.Windows.Forms.ColumnHeader()
         Me.ColumnHeader3 = New System.Windows.Forms.ColumnHeader()
@@ -35,18 +35,18 @@ Partial Public Class MainView
         Me.ColumnHeader9 = New System.Windows.Forms.ColumnHeader()
         Me.LabelAgencyName = New System.Windows.Forms.Label()
         Me.TabPageMap = New System.Windows.Forms.TabPage()
-        Me.WebBrowser1 = New AxSHDocVw.AxWebBrowser()
-        Me.ToolBar2 = New System.Windows.Forms.ToolBar()
+        Me.WebBrowserMap = New AxSHDocVw.AxWebBrowser()
+        Me.ToolBar_Map = New System.Windows.Forms.ToolBar()
         Me.ToolBarButtonRefresh = New System.Windows.Forms.ToolBarButton()
         Me.ToolBarButtonViewInBrowser = New System.Windows.Forms.ToolBarButton()
         Me.TabPageWebPage = New System.Windows.Forms.TabPage()
-        Me.WebBrowser2 = New AxSHDocVw.AxWebBrowser()
-        Me.ToolBar3 = New System.Windows.Forms.ToolBar()
+        Me.WebBrowserWebPage = New AxSHDocVw.AxWebBrowser()
+        Me.ToolBar_WebPage = New System.Windows.Forms.ToolBar()
         Me.ToolBarButtonRefreshWebPage = New System.Windows.Forms.ToolBarButton()
         Me.ToolBarButtonOpenWPinExternalBrowser = New System.Windows.Forms.ToolBarButton()
         Me.TabPageAddAgency = New System.Windows.Forms.TabPage()
         Me.DataGrid_EditAgency = New System.Windows.Forms.DataGrid()
-        Me.ToolBar4 = New System.Windows.Forms.ToolBar()
+        Me.ToolBar_EditAgency = New System.Windows.Forms.ToolBar()
         Me.ToolBarButton17 = New System.Windows.Forms.ToolBarButton()
         Me.TabPageAddAgent = New System.Windows.Forms.TabPage()
         Me.Label10 = New System.Windows.Forms.Label()
@@ -111,7 +111,7 @@ Partial Public Class MainView
         Me.ToolBarButton_Labels = New System.Windows.Forms.ToolBarButton()
         Me.TabPageOnline = New System.Windows.Forms.TabPage()
         Me.WebBrowserOnline = New AxSHDocVw.AxWebBrowser()
-        Me.ToolBar5 = New System.Windows.Forms.ToolBar()
+        Me.ToolBar_Online = New System.Windows.Forms.ToolBar()
         Me.ToolBarButton11 = New System.Windows.Forms.ToolBarButton()
         Me.ToolBarButton12 = New System.Windows.Forms.ToolBarButton()
         Me.ToolBarButton13 = New System.Windows.Forms.ToolBarButton()
@@ -141,7 +141,7 @@ Partial Public Class MainView
         Me.MenuItem3 = New System.Windows.Forms.MenuItem()
         Me.MenuItem_SendCopyOfmessage = New System.Windows.Forms.MenuItem()
         Me.MenuItem9 = New System.Windows.Forms.MenuItem()
-        Me.MenuItem10 = New System.Windows.Forms.MenuItem()
+        Me.MenuItem_SendMessage = New System.Windows.Forms.MenuItem()
         Me.MenuItem_PrintLabels = New System.Windows.Forms.MenuItem()
         Me.MenuItem7 = New System.Windows.Forms.MenuItem()
         Me.MenuItem_Online = New System.Windows.Forms.MenuItem()
@@ -165,13 +165,13 @@ Partial Public Class MainView
         Me.PanelMain.SuspendLayout()
         Me.TabControl1.SuspendLayout()
         Me.TabPageAgencies.SuspendLayout()
-        Me.TabControl2.SuspendLayout()
+        Me.TabControl_Agency.SuspendLayout()
         Me.TabPageAgents.SuspendLayout()
         Me.PanelAgentList.SuspendLayout()
         Me.TabPageMap.SuspendLayout()
-        CType(Me.WebBrowser1, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.WebBrowserMap, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.TabPageWebPage.SuspendLayout()
-        CType(Me.WebBrowser2, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.WebBrowserWebPage, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.TabPageAddAgency.SuspendLayout()
         CType(Me.DataGrid_EditAgency, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.TabPageAddAgent.SuspendLayout()
@@ -205,7 +205,7 @@ Partial Public Class MainView
         '
         'PanelStatusAndProgress
         '
-        Me.PanelStatusAndProgress.Controls.AddRange(New System.Windows.Forms.Control() {Me.ProgressBar1, Me.Label1})
+        Me.PanelStatusAndProgress.Controls.AddRange(New System.Windows.Forms.Control() {Me.ProgressBar1, Me.Label_Status})
         Me.PanelStatusAndProgress.Dock = System.Windows.Forms.DockStyle.Bottom
         Me.PanelStatusAndProgress.Location = New System.Drawing.Point(0, 56)
         Me.PanelStatusAndProgress.Name = "PanelStatusAndProgress"
@@ -219,15 +219,15 @@ Partial Public Class MainView
         Me.ProgressBar1.Size = New System.Drawing.Size(680, 8)
         Me.ProgressBar1.TabIndex = 4
         '
-        'Label1
+        'Label_Status
         '
-        Me.Label1.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
-        Me.Label1.Dock = System.Windows.Forms.DockStyle.Bottom
-        Me.Label1.Location = New System.Drawing.Point(0, 8)
-        Me.Label1.Name = "Label1"
-        Me.Label1.Size = New System.Drawing.Size(680, 16)
-        Me.Label1.TabIndex = 2
-        Me.Label1.TextAlign = System.Drawing.ContentAlignment.BottomLeft
+        Me.Label_Status.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.Label_Status.Dock = System.Windows.Forms.DockStyle.Bottom
+        Me.Label_Status.Location = New System.Drawing.Point(0, 8)
+        Me.Label_Status.Name = "Label_Status"
+        Me.Label_Status.Size = New System.Drawing.Size(680, 16)
+        Me.Label_Status.TabIndex = 2
+        Me.Label_Status.TextAlign = System.Drawing.ContentAlignment.BottomLeft
         '
         'WebBrowserAds
         '
@@ -240,23 +240,23 @@ Partial Public Class MainView
         '
         'PanelTop
         '
-        Me.PanelTop.Controls.AddRange(New System.Windows.Forms.Control() {Me.ToolBar1})
+        Me.PanelTop.Controls.AddRange(New System.Windows.Forms.Control() {Me.ToolBar_Main})
         Me.PanelTop.Dock = System.Windows.Forms.DockStyle.Top
         Me.PanelTop.Name = "PanelTop"
         Me.PanelTop.Size = New System.Drawing.Size(680, 32)
         Me.PanelTop.TabIndex = 1
         '
-        'ToolBar1
+        'ToolBar_Main
         '
-        Me.ToolBar1.Buttons.AddRange(New System.Windows.Forms.ToolBarButton() {Me.ToolBarButtonReload, Me.ToolBarButton1})
-        Me.ToolBar1.ButtonSize = New System.Drawing.Size(72, 24)
-        Me.ToolBar1.DropDownArrows = True
-        Me.ToolBar1.ImageList = Me.ImageList1
-        Me.ToolBar1.Name = "ToolBar1"
-        Me.ToolBar1.ShowToolTips = True
-        Me.ToolBar1.Size = New System.Drawing.Size(680, 27)
-        Me.ToolBar1.TabIndex = 0
-        Me.ToolBar1.TextAlign = System.Windows.Forms.ToolBarTextAlign.Right
+        Me.ToolBar_Main.Buttons.AddRange(New System.Windows.Forms.ToolBarButton() {Me.ToolBarButtonReload, Me.ToolBarButton1})
+        Me.ToolBar_Main.ButtonSize = New System.Drawing.Size(72, 24)
+        Me.ToolBar_Main.DropDownArrows = True
+        Me.ToolBar_Main.ImageList = Me.ImageList1
+        Me.ToolBar_Main.Name = "ToolBar_Main"
+        Me.ToolBar_Main.ShowToolTips = True
+        Me.ToolBar_Main.Size = New System.Drawing.Size(680, 27)
+        Me.ToolBar_Main.TabIndex = 0
+        Me.ToolBar_Main.TextAlign = System.Windows.Forms.ToolBarTextAlign.Right
         '
         'ToolBarButtonReload
         '
@@ -301,23 +301,23 @@ Partial Public Class MainView
         '
         'TabPageAgencies
         '
-        Me.TabPageAgencies.Controls.AddRange(New System.Windows.Forms.Control() {Me.TabControl2, Me.Splitter_Agents, Me.Panel_AgenciesLeft})
+        Me.TabPageAgencies.Controls.AddRange(New System.Windows.Forms.Control() {Me.TabControl_Agency, Me.Splitter_Agents, Me.Panel_AgenciesLeft})
         Me.TabPageAgencies.Location = New System.Drawing.Point(4, 22)
         Me.TabPageAgencies.Name = "TabPageAgencies"
         Me.TabPageAgencies.Size = New System.Drawing.Size(672, 287)
         Me.TabPageAgencies.TabIndex = 0
         Me.TabPageAgencies.Text = "Agencies"
         '
-        'TabControl2
+        'TabControl_Agency
         '
-        Me.TabControl2.Controls.AddRange(New System.Windows.Forms.Control() {Me.TabPageAgents, Me.TabPageMap, Me.TabPageWebPage, Me.TabPageAddAgency, Me.TabPageAddAgent})
-        Me.TabControl2.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.TabControl2.ItemSize = New System.Drawing.Size(45, 18)
-        Me.TabControl2.Location = New System.Drawing.Point(203, 0)
-        Me.TabControl2.Name = "TabControl2"
-        Me.TabControl2.SelectedIndex = 0
-        Me.TabControl2.Size = New System.Drawing.Size(469, 287)
-        Me.TabControl2.TabIndex = 5
+        Me.TabControl_Agency.Controls.AddRange(New System.Windows.Forms.Control() {Me.TabPageAgents, Me.TabPageMap, Me.TabPageWebPage, Me.TabPageAddAgency, Me.TabPageAddAgent})
+        Me.TabControl_Agency.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.TabControl_Agency.ItemSize = New System.Drawing.Size(45, 18)
+        Me.TabControl_Agency.Location = New System.Drawing.Point(203, 0)
+        Me.TabControl_Agency.Name = "TabControl_Agency"
+        Me.TabControl_Agency.SelectedIndex = 0
+        Me.TabControl_Agency.Size = New System.Drawing.Size(469, 287)
+        Me.TabControl_Agency.TabIndex = 5
         '
         'TabPageAgents
         '
@@ -330,26 +330,26 @@ Partial Public Class MainView
         '
         'PanelAgentList
         '
-        Me.PanelAgentList.Controls.AddRange(New System.Windows.Forms.Control() {Me.ListView1})
+        Me.PanelAgentList.Controls.AddRange(New System.Windows.Forms.Control() {Me.ListView_Agents})
         Me.PanelAgentList.Dock = System.Windows.Forms.DockStyle.Fill
         Me.PanelAgentList.Location = New System.Drawing.Point(0, 16)
         Me.PanelAgentList.Name = "PanelAgentList"
         Me.PanelAgentList.Size = New System.Drawing.Size(461, 245)
         Me.PanelAgentList.TabIndex = 2
         '
-        'ListView1
+        'ListView_Agents
         '
-        Me.ListView1.AllowColumnReorder = True
-        Me.ListView1.BorderStyle = System.Windows.Forms.BorderStyle.None
-        Me.ListView1.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.ColumnHeader1, Me.ColumnHeader2, Me.ColumnHeader3, Me.ColumnHeader4, Me.ColumnHeader5, Me.ColumnHeader6, Me.ColumnHeader8, Me.ColumnHeader9})
-        Me.ListView1.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.ListView1.FullRowSelect = True
-        Me.ListView1.LabelWrap = False
-        Me.ListView1.MultiSelect = False
-        Me.ListView1.Name = "ListView1"
-        Me.ListView1.Size = New System.Drawing.Size(461, 245)
-        Me.ListView1.TabIndex = 1
-        Me.ListView1.View = System.Windows.Forms.View.Details
+        Me.ListView_Agents.AllowColumnReorder = True
+        Me.ListView_Agents.BorderStyle = System.Windows.Forms.BorderStyle.None
+        Me.ListView_Agents.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.ColumnHeader1, Me.ColumnHeader2, Me.ColumnHeader3, Me.ColumnHeader4, Me.ColumnHeader5, Me.ColumnHeader6, Me.ColumnHeader8, Me.ColumnHeader9})
+        Me.ListView_Agents.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.ListView_Agents.FullRowSelect = True
+        Me.ListView_Agents.LabelWrap = False
+        Me.ListView_Agents.MultiSelect = False
+        Me.ListView_Agents.Name = "ListView_Agents"
+        Me.ListView_Agents.Size = New System.Drawing.Size(461, 245)
+        Me.ListView_Agents.TabIndex = 1
+        Me.ListView_Agents.View = System.Windows.Forms.View.Details
         '
         'ColumnHeader1
         '
@@ -405,7 +405,7 @@ Partial Public Class MainView
         '
         'TabPageMap
         '
-        Me.TabPageMap.Controls.AddRange(New System.Windows.Forms.Control() {Me.WebBrowser1, Me.ToolBar2})
+        Me.TabPageMap.Controls.AddRange(New System.Windows.Forms.Control() {Me.WebBrowserMap, Me.ToolBar_Map})
         Me.TabPageMap.Location = New System.Drawing.Point(4, 22)
         Me.TabPageMap.Name = "TabPageMap"
         Me.TabPageMap.Size = New System.Drawing.Size(461, 261)
@@ -413,26 +413,26 @@ Partial Public Class MainView
         Me.TabPageMap.Text = "Map"
         Me.TabPageMap.Visible = False
         '
-        'WebBrowser1
+        'WebBrowserMap
         '
-        Me.WebBrowser1.ContainingControl = Me
-        Me.WebBrowser1.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.WebBrowser1.Enabled = True
-        Me.WebBrowser1.Location = New System.Drawing.Point(0, 25)
-        Me.WebBrowser1.OcxState = CType(resources.GetObject("WebBrowser1.OcxState"), System.Windows.Forms.AxHost.State)
-        Me.WebBrowser1.Size = New System.Drawing.Size(461, 236)
-        Me.WebBrowser1.TabIndex = 2
+        Me.WebBrowserMap.ContainingControl = Me
+        Me.WebBrowserMap.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.WebBrowserMap.Enabled = True
+        Me.WebBrowserMap.Location = New System.Drawing.Point(0, 25)
+        Me.WebBrowserMap.OcxState = CType(resources.GetObject("WebBrowserMap.OcxState"), System.Windows.Forms.AxHost.State)
+        Me.WebBrowserMap.Size = New System.Drawing.Size(461, 236)
+        Me.WebBrowserMap.TabIndex = 2
         '
-        'ToolBar2
+        'ToolBar_Map
         '
-        Me.ToolBar2.Buttons.AddRange(New System.Windows.Forms.ToolBarButton() {Me.ToolBarButtonRefresh, Me.ToolBarButtonViewInBrowser})
-        Me.ToolBar2.DropDownArrows = True
-        Me.ToolBar2.ImageList = Me.ImageList1
-        Me.ToolBar2.Name = "ToolBar2"
-        Me.ToolBar2.ShowToolTips = True
-        Me.ToolBar2.Size = New System.Drawing.Size(461, 25)
-        Me.ToolBar2.TabIndex = 1
-        Me.ToolBar2.TextAlign = System.Windows.Forms.ToolBarTextAlign.Right
+        Me.ToolBar_Map.Buttons.AddRange(New System.Windows.Forms.ToolBarButton() {Me.ToolBarButtonRefresh, Me.ToolBarButtonViewInBrowser})
+        Me.ToolBar_Map.DropDownArrows = True
+        Me.ToolBar_Map.ImageList = Me.ImageList1
+        Me.ToolBar_Map.Name = "ToolBar_Map"
+        Me.ToolBar_Map.ShowToolTips = True
+        Me.ToolBar_Map.Size = New System.Drawing.Size(461, 25)
+        Me.ToolBar_Map.TabIndex = 1
+        Me.ToolBar_Map.TextAlign = System.Windows.Forms.ToolBarTextAlign.Right
         '
         'ToolBarButtonRefresh
         '
@@ -449,7 +449,7 @@ Partial Public Class MainView
         '
         'TabPageWebPage
         '
-        Me.TabPageWebPage.Controls.AddRange(New System.Windows.Forms.Control() {Me.WebBrowser2, Me.ToolBar3})
+        Me.TabPageWebPage.Controls.AddRange(New System.Windows.Forms.Control() {Me.WebBrowserWebPage, Me.ToolBar_WebPage})
         Me.TabPageWebPage.Location = New System.Drawing.Point(4, 22)
         Me.TabPageWebPage.Name = "TabPageWebPage"
         Me.TabPageWebPage.Size = New System.Drawing.Size(461, 261)
@@ -457,26 +457,26 @@ Partial Public Class MainView
         Me.TabPageWebPage.Text = "Web Page"
         Me.TabPageWebPage.Visible = False
         '
-        'WebBrowser2
+        'WebBrowserWebPage
         '
-        Me.WebBrowser2.ContainingControl = Me
-        Me.WebBrowser2.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.WebBrowser2.Enabled = True
-        Me.WebBrowser2.Location = New System.Drawing.Point(0, 25)
-        Me.WebBrowser2.OcxState = CType(resources.GetObject("WebBrowser2.OcxState"), System.Windows.Forms.AxHost.State)
-        Me.WebBrowser2.Size = New System.Drawing.Size(461, 236)
-        Me.WebBrowser2.TabIndex = 3
+        Me.WebBrowserWebPage.ContainingControl = Me
+        Me.WebBrowserWebPage.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.WebBrowserWebPage.Enabled = True
+        Me.WebBrowserWebPage.Location = New System.Drawing.Point(0, 25)
+        Me.WebBrowserWebPage.OcxState = CType(resources.GetObject("WebBrowserWebPage.OcxState"), System.Windows.Forms.AxHost.State)
+        Me.WebBrowserWebPage.Size = New System.Drawing.Size(461, 236)
+        Me.WebBrowserWebPage.TabIndex = 3
         '
-        'ToolBar3
+        'ToolBar_WebPage
         '
-        Me.ToolBar3.Buttons.AddRange(New System.Windows.Forms.ToolBarButton() {Me.ToolBarButtonRefreshWebPage, Me.ToolBarButtonOpenWPinExternalBrowser})
-        Me.ToolBar3.DropDownArrows = True
-        Me.ToolBar3.ImageList = Me.ImageList1
-        Me.ToolBar3.Name = "ToolBar3"
-        Me.ToolBar3.ShowToolTips = True
-        Me.ToolBar3.Size = New System.Drawing.Size(461, 25)
-        Me.ToolBar3.TabIndex = 2
-        Me.ToolBar3.TextAlign = System.Windows.Forms.ToolBarTextAlign.Right
+        Me.ToolBar_WebPage.Buttons.AddRange(New System.Windows.Forms.ToolBarButton() {Me.ToolBarButtonRefreshWebPage, Me.ToolBarButtonOpenWPinExternalBrowser})
+        Me.ToolBar_WebPage.DropDownArrows = True
+        Me.ToolBar_WebPage.ImageList = Me.ImageList1
+        Me.ToolBar_WebPage.Name = "ToolBar_WebPage"
+        Me.ToolBar_WebPage.ShowToolTips = True
+        Me.ToolBar_WebPage.Size = New System.Drawing.Size(461, 25)
+        Me.ToolBar_WebPage.TabIndex = 2
+        Me.ToolBar_WebPage.TextAlign = System.Windows.Forms.ToolBarTextAlign.Right
         '
         'ToolBarButtonRefreshWebPage
         '
@@ -492,7 +492,7 @@ Partial Public Class MainView
         '
         'TabPageAddAgency
         '
-        Me.TabPageAddAgency.Controls.AddRange(New System.Windows.Forms.Control() {Me.DataGrid_EditAgency, Me.ToolBar4})
+        Me.TabPageAddAgency.Controls.AddRange(New System.Windows.Forms.Control() {Me.DataGrid_EditAgency, Me.ToolBar_EditAgency})
         Me.TabPageAddAgency.Location = New System.Drawing.Point(4, 22)
         Me.TabPageAddAgency.Name = "TabPageAddAgency"
         Me.TabPageAddAgency.Size = New System.Drawing.Size(461, 261)
@@ -513,16 +513,16 @@ Partial Public Class MainView
         Me.DataGrid_EditAgency.Size = New System.Drawing.Size(461, 236)
         Me.DataGrid_EditAgency.TabIndex = 1
         '
-        'ToolBar4
+        'ToolBar_EditAgency
         '
-        Me.ToolBar4.Buttons.AddRange(New System.Windows.Forms.ToolBarButton() {Me.ToolBarButton17})
-        Me.ToolBar4.DropDownArrows = True
-        Me.ToolBar4.ImageList = Me.ImageList1
-        Me.ToolBar4.Name = "ToolBar4"
-        Me.ToolBar4.ShowToolTips = True
-        Me.ToolBar4.Size = New System.Drawing.Size(461, 25)
-        Me.ToolBar4.TabIndex = 0
-        Me.ToolBar4.TextAlign = System.Windows.Forms.ToolBarTextAlign.Right
+        Me.ToolBar_EditAgency.Buttons.AddRange(New System.Windows.Forms.ToolBarButton() {Me.ToolBarButton17})
+        Me.ToolBar_EditAgency.DropDownArrows = True
+        Me.ToolBar_EditAgency.ImageList = Me.ImageList1
+        Me.ToolBar_EditAgency.Name = "ToolBar_EditAgency"
+        Me.ToolBar_EditAgency.ShowToolTips = True
+        Me.ToolBar_EditAgency.Size = New System.Drawing.Size(461, 25)
+        Me.ToolBar_EditAgency.TabIndex = 0
+        Me.ToolBar_EditAgency.TextAlign = System.Windows.Forms.ToolBarTextAlign.Right
         '
         'ToolBarButton17
         '
@@ -1101,7 +1101,7 @@ Partial Public Class MainView
         '
         'TabPageOnline
         '
-        Me.TabPageOnline.Controls.AddRange(New System.Windows.Forms.Control() {Me.WebBrowserOnline, Me.ToolBar5})
+        Me.TabPageOnline.Controls.AddRange(New System.Windows.Forms.Control() {Me.WebBrowserOnline, Me.ToolBar_Online})
         Me.TabPageOnline.Location = New System.Drawing.Point(4, 22)
         Me.TabPageOnline.Name = "TabPageOnline"
         Me.TabPageOnline.Size = New System.Drawing.Size(672, 287)
@@ -1118,16 +1118,16 @@ Partial Public Class MainView
         Me.WebBrowserOnline.Size = New System.Drawing.Size(672, 262)
         Me.WebBrowserOnline.TabIndex = 1
         '
-        'ToolBar5
+        'ToolBar_Online
         '
-        Me.ToolBar5.Buttons.AddRange(New System.Windows.Forms.ToolBarButton() {Me.ToolBarButton11, Me.ToolBarButton12, Me.ToolBarButton13, Me.ToolBarButton14, Me.ToolBarButton16, Me.ToolBarButton19, Me.ToolBarButton15})
-        Me.ToolBar5.DropDownArrows = True
-        Me.ToolBar5.ImageList = Me.ImageList1
-        Me.ToolBar5.Name = "ToolBar5"
-        Me.ToolBar5.ShowToolTips = True
-        Me.ToolBar5.Size = New System.Drawing.Size(672, 25)
-        Me.ToolBar5.TabIndex = 0
-        Me.ToolBar5.TextAlign = System.Windows.Forms.ToolBarTextAlign.Right
+        Me.ToolBar_Online.Buttons.AddRange(New System.Windows.Forms.ToolBarButton() {Me.ToolBarButton11, Me.ToolBarButton12, Me.ToolBarButton13, Me.ToolBarButton14, Me.ToolBarButton16, Me.ToolBarButton19, Me.ToolBarButton15})
+        Me.ToolBar_Online.DropDownArrows = True
+        Me.ToolBar_Online.ImageList = Me.ImageList1
+        Me.ToolBar_Online.Name = "ToolBar_Online"
+        Me.ToolBar_Online.ShowToolTips = True
+        Me.ToolBar_Online.Size = New System.Drawing.Size(672, 25)
+        Me.ToolBar_Online.TabIndex = 0
+        Me.ToolBar_Online.TextAlign = System.Windows.Forms.ToolBarTextAlign.Right
         '
         'ToolBarButton11
         '
@@ -1230,7 +1230,7 @@ Partial Public Class MainView
         'MenuItem4
         '
         Me.MenuItem4.Index = 2
-        Me.MenuItem4.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuItem_SendSelect, Me.MenuItem_SendCopyOfmessage, Me.MenuItem9, Me.MenuItem10, Me.MenuItem_PrintLabels})
+        Me.MenuItem4.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuItem_SendSelect, Me.MenuItem_SendCopyOfmessage, Me.MenuItem9, Me.MenuItem_SendMessage, Me.MenuItem_PrintLabels})
         Me.MenuItem4.Text = "Tools"
         '
         'MenuItem_SendSelect
@@ -1292,10 +1292,10 @@ Partial Public Class MainView
         Me.MenuItem9.Index = 2
         Me.MenuItem9.Text = "-"
         '
-        'MenuItem10
+        'MenuItem_SendMessage
         '
-        Me.MenuItem10.Index = 3
-        Me.MenuItem10.Text = "Send Message"
+        Me.MenuItem_SendMessage.Index = 3
+        Me.MenuItem_SendMessage.Text = "Send Message"
         '
         'MenuItem_PrintLabels
         '
@@ -1399,13 +1399,13 @@ Partial Public Class MainView
         Me.PanelMain.ResumeLayout(False)
         Me.TabControl1.ResumeLayout(False)
         Me.TabPageAgencies.ResumeLayout(False)
-        Me.TabControl2.ResumeLayout(False)
+        Me.TabControl_Agency.ResumeLayout(False)
         Me.TabPageAgents.ResumeLayout(False)
         Me.PanelAgentList.ResumeLayout(False)
         Me.TabPageMap.ResumeLayout(False)
-        CType(Me.WebBrowser1, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.WebBrowserMap, System.ComponentModel.ISupportInitialize).EndInit()
         Me.TabPageWebPage.ResumeLayout(False)
-        CType(Me.WebBrowser2, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.WebBrowserWebPage, System.ComponentModel.ISupportInitialize).EndInit()
         Me.TabPageAddAgency.ResumeLayout(False)
         CType(Me.DataGrid_EditAgency, System.ComponentModel.ISupportInitialize).EndInit()
         Me.TabPageAddAgent.ResumeLayout(False)

@@ -40,10 +40,10 @@ Partial Public Class MainView
     End Sub
 
     Friend Sub setStatus(ByVal statusText As String)
-        Me.Label1.Text = statusText
+        Me.Label_Status.Text = statusText
         ' Forces an immediate repaint because callers keep the UI thread busy with long calls, so
         ' a normal paint would not arrive in time.
-        Me.Label1.Update()
+        Me.Label_Status.Update()
     End Sub
 
     Private Sub doTheWork()
@@ -78,7 +78,7 @@ Partial Public Class MainView
         End If
         Call setStatus("")
     End Sub
-    Private Sub ToolBar1_ButtonClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles ToolBar1.ButtonClick
+    Private Sub ToolBar_Main_ButtonClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles ToolBar_Main.ButtonClick
         ' Every button first switches to tab 1, whichever button was pressed.
         Me.TabControl1.SelectedIndex = 1
         Select Case e.Button.Tag
@@ -121,11 +121,11 @@ Partial Public Class MainView
                     End If
                     ' Skips navigation when the page is already shown, so reselecting the same
                     ' agency does not reload it.
-                    If WebBrowser2.LocationURL <> webpage Then
-                        WebBrowser2.Navigate(webpage)
+                    If WebBrowserWebPage.LocationURL <> webpage Then
+                        WebBrowserWebPage.Navigate(webpage)
                     End If
-                ElseIf WebBrowser2.LocationURL <> "about:blank" Then
-                    WebBrowser2.Navigate("about:blank")
+                ElseIf WebBrowserWebPage.LocationURL <> "about:blank" Then
+                    WebBrowserWebPage.Navigate("about:blank")
 
                 End If
             End With
@@ -164,11 +164,11 @@ Partial Public Class MainView
                 ' them the browser is blanked.
                 If address <> "" Or city <> "" Or zipCode <> "" Then
                     webpageAddress = "http://www.mapquest.com/maps/map.adp?country=" & countryCode & "&address=" & Uri.EscapeDataString(address) & "&city=" & Uri.EscapeDataString(city) & "&state=" & provinceCode & "&zipcode=" & Uri.EscapeDataString(zipCode) & "&addtohistory=&submit.x=35&submit.y=8&size=big"
-                    If WebBrowser1.LocationURL <> webpageAddress Then
-                        WebBrowser1.Navigate(webpageAddress)
+                    If WebBrowserMap.LocationURL <> webpageAddress Then
+                        WebBrowserMap.Navigate(webpageAddress)
                     End If
-                ElseIf WebBrowser1.LocationURL <> "about:blank" Then
-                    WebBrowser1.Navigate("about:blank")
+                ElseIf WebBrowserMap.LocationURL <> "about:blank" Then
+                    WebBrowserMap.Navigate("about:blank")
                 End If
             End With
 
@@ -268,8 +268,8 @@ Partial Public Class MainView
                     Me.TabControl1.SelectedIndex = 3
                     WebBrowserOnline.Navigate("http://www.zalmetro.com/obvania/headhunter/password_remainder.asp")
             End Select
-        Catch e_toolbar_barprofile As Exception
-            messageProcessor("ERROR: " & e_toolbar_barprofile.Message)
+        Catch ex As Exception
+            messageProcessor("ERROR: " & ex.Message)
         Finally
             ' Focus returns to the form even after an error.
             Me.Focus()
@@ -277,7 +277,7 @@ Partial Public Class MainView
         End Try
     End Sub
 
-    Private Sub MenuItem3_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem_register.Click
+    Private Sub MenuItem_register_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem_register.Click
         Me.TabControl1.SelectedIndex = 1
         UserRegister(False)
     End Sub
@@ -308,9 +308,9 @@ Partial Public Class MainView
 
             getAgentsFromWebservice(AgencyID)
 
-            ' Only the visible tab is refreshed. The other tabs refresh when TabControl2 changes
+            ' Only the visible tab is refreshed. The other tabs refresh when TabControl_Agency changes
             ' selection.
-            Select Case Me.TabControl2.SelectedIndex
+            Select Case Me.TabControl_Agency.SelectedIndex
                 Case 0
                     LabelAgencyName.Text = .Text
                 Case 1
@@ -328,12 +328,12 @@ Partial Public Class MainView
     End Sub
 
 
-    Private Sub WebBrowser1_ProgressChange(ByVal sender As Object, ByVal e As AxSHDocVw.DWebBrowserEvents2_ProgressChangeEvent) Handles WebBrowser1.ProgressChange
+    Private Sub WebBrowserMap_ProgressChange(ByVal sender As Object, ByVal e As AxSHDocVw.DWebBrowserEvents2_ProgressChangeEvent) Handles WebBrowserMap.ProgressChange
 
         If e.progress > 0 Then
-            Me.WebBrowser1.Cursor = Cursors.WaitCursor
+            Me.WebBrowserMap.Cursor = Cursors.WaitCursor
         Else
-            Me.WebBrowser1.Cursor = Cursors.Arrow
+            Me.WebBrowserMap.Cursor = Cursors.Arrow
         End If
         Me.ProgressBar1.Visible = True
 
@@ -342,12 +342,12 @@ Partial Public Class MainView
         Me.ProgressBar1.Update()
     End Sub
 
-    Private Sub WebBrowser2_ProgressChange(ByVal sender As Object, ByVal e As AxSHDocVw.DWebBrowserEvents2_ProgressChangeEvent) Handles WebBrowser2.ProgressChange
+    Private Sub WebBrowserWebPage_ProgressChange(ByVal sender As Object, ByVal e As AxSHDocVw.DWebBrowserEvents2_ProgressChangeEvent) Handles WebBrowserWebPage.ProgressChange
 
         If e.progress > 0 Then
-            Me.WebBrowser2.Cursor = Cursors.WaitCursor
+            Me.WebBrowserWebPage.Cursor = Cursors.WaitCursor
         Else
-            Me.WebBrowser2.Cursor = Cursors.Arrow
+            Me.WebBrowserWebPage.Cursor = Cursors.Arrow
         End If
         Me.ProgressBar1.Visible = True
 
@@ -356,14 +356,14 @@ Partial Public Class MainView
         Me.ProgressBar1.Update()
     End Sub
 
-    Private Sub TabControl2_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TabControl2.SelectedIndexChanged
+    Private Sub TabControl_Agency_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TabControl_Agency.SelectedIndexChanged
         ' A disabled page only shows the message. Nothing is navigated for it.
-        If Not TabControl2.TabPages(TabControl2.SelectedIndex).Enabled Then
+        If Not TabControl_Agency.TabPages(TabControl_Agency.SelectedIndex).Enabled Then
             messageProcessor("You must log in first.")
             Return
         End If
 
-        Select Case Me.TabControl2.SelectedIndex
+        Select Case Me.TabControl_Agency.SelectedIndex
             Case 1
                 navigateMap()
             Case 2
@@ -428,7 +428,7 @@ Partial Public Class MainView
         End Select
     End Sub
 
-    Private Sub MenuItem10_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem10.Click
+    Private Sub MenuItem_SendMessage_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem_SendMessage.Click
         Me.TabControl1.SelectedIndex = 2
     End Sub
     Private Sub MenuItem_UnsentAgencies_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem_UnsentAgencies.Click
@@ -540,11 +540,11 @@ Partial Public Class MainView
     End Sub
 
     Function checkInternetConnection() As Boolean
-        Dim myCAAWS As New com.zalmetro.www.HeadHunter
+        Dim webService As New com.zalmetro.www.HeadHunter
         Try
             ' A Discover round trip to the service is the reachability test. Any exception counts
             ' as offline.
-            myCAAWS.Discover()
+            webService.Discover()
             Return True
         Catch ex As Exception
             MsgBox("ERROR: The online portion of software is not available. You may not have connection to the Internet.", MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, "Internet connection error")

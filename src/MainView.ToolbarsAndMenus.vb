@@ -10,7 +10,7 @@ Partial Public Class MainView
     ''' Every browser command runs inside one Try whose Catch is empty, so a failing command leaves
     ''' the page as it is and shows nothing.
     ''' </summary>
-    Private Sub ToolBar5_ButtonClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles ToolBar5.ButtonClick
+    Private Sub ToolBar_Online_ButtonClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles ToolBar_Online.ButtonClick
         Try
             Select Case e.Button.Tag
                 Case "back"
@@ -37,7 +37,7 @@ Partial Public Class MainView
     ''' Each "apply" click opens a new, independent Form_ShowChanges that reaches back to this form
     ''' through mainForm.
     ''' </summary>
-    Private Sub ToolBar4_ButtonClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles ToolBar4.ButtonClick
+    Private Sub ToolBar_EditAgency_ButtonClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles ToolBar_EditAgency.ButtonClick
         Dim frm As Form_ShowChanges
         Select Case e.Button.Tag
             Case "apply"
@@ -256,24 +256,24 @@ Partial Public Class MainView
         xFrmPrint.Show()
     End Sub
 
-    Private Sub ToolBar3_ButtonClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles ToolBar3.ButtonClick
+    Private Sub ToolBar_WebPage_ButtonClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles ToolBar_WebPage.ButtonClick
         Select Case e.Button.Tag
             Case "Refresh Web Page"
-                WebBrowser2.Refresh()
+                WebBrowserWebPage.Refresh()
             Case "Open Web Page in External Browser"
-                If Not WebBrowser2.Document Is Nothing Then
-                    Shell("EXPLORER """ & Replace(WebBrowser2.Document.location.href, """", "%22") & """")
+                If Not WebBrowserWebPage.Document Is Nothing Then
+                    Shell("EXPLORER """ & Replace(WebBrowserWebPage.Document.location.href, """", "%22") & """")
                 End If
         End Select
     End Sub
 
-    Private Sub ToolBar2_ButtonClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles ToolBar2.ButtonClick
+    Private Sub ToolBar_Map_ButtonClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles ToolBar_Map.ButtonClick
         Select Case e.Button.Tag
             Case "Refresh Map"
-                WebBrowser1.Refresh()
+                WebBrowserMap.Refresh()
             Case "Open Map in External Browser"
-                If Not WebBrowser1.Document Is Nothing Then
-                    Shell("EXPLORER """ & Replace(WebBrowser1.Document.location.href, """", "%22") & """")
+                If Not WebBrowserMap.Document Is Nothing Then
+                    Shell("EXPLORER """ & Replace(WebBrowserMap.Document.location.href, """", "%22") & """")
                 End If
         End Select
     End Sub

@@ -71,7 +71,7 @@ Partial Public Class MainView
     Friend WithEvents WebBrowserOnline As AxSHDocVw.AxWebBrowser
     Friend WithEvents LabelProfile_Name As System.Windows.Forms.Label
     Friend WithEvents Label3 As System.Windows.Forms.Label
-    Friend WithEvents ToolBar5 As System.Windows.Forms.ToolBar
+    Friend WithEvents ToolBar_Online As System.Windows.Forms.ToolBar
     Friend WithEvents ToolBarButton11 As System.Windows.Forms.ToolBarButton
     Friend WithEvents ToolBarButton12 As System.Windows.Forms.ToolBarButton
     Friend WithEvents ToolBarButton13 As System.Windows.Forms.ToolBarButton
@@ -97,7 +97,7 @@ Partial Public Class MainView
     Friend WithEvents Splitter3 As System.Windows.Forms.Splitter
     Friend WithEvents PanelStatus As System.Windows.Forms.Panel
     Friend WithEvents TextBox_ProfileAddress As System.Windows.Forms.TextBox
-    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Label_Status As System.Windows.Forms.Label
     ''' <summary>
     ''' Declared fully qualified on purpose. With System.Threading imported, a bare Timer would
     ''' resolve to System.Threading.Timer, whose callbacks run on a pool thread. This Windows Forms
@@ -106,7 +106,7 @@ Partial Public Class MainView
     Friend WithEvents TimerProgressAnimation As System.Windows.Forms.Timer
     Friend WithEvents Label2 As System.Windows.Forms.Label
     Friend WithEvents TextBox_ProfileCity As System.Windows.Forms.TextBox
-    Friend WithEvents ToolBar1 As System.Windows.Forms.ToolBar
+    Friend WithEvents ToolBar_Main As System.Windows.Forms.ToolBar
     Friend WithEvents Label5 As System.Windows.Forms.Label
     Friend WithEvents PanelTop As System.Windows.Forms.Panel
     Friend WithEvents ComboBox_ProfileProvince As System.Windows.Forms.ComboBox
@@ -142,7 +142,7 @@ Partial Public Class MainView
     Friend WithEvents MenuItem8 As System.Windows.Forms.MenuItem
     Friend WithEvents Splitter_Agents As System.Windows.Forms.Splitter
     Friend WithEvents MenuItem9 As System.Windows.Forms.MenuItem
-    Friend WithEvents MenuItem10 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem_SendMessage As System.Windows.Forms.MenuItem
     Friend WithEvents MenuItem12 As System.Windows.Forms.MenuItem
     Friend WithEvents Label10 As System.Windows.Forms.Label
     Friend WithEvents MenuItem_SendSelect As System.Windows.Forms.MenuItem
@@ -153,7 +153,7 @@ Partial Public Class MainView
     Friend WithEvents MenuItem_top10Agencies As System.Windows.Forms.MenuItem
     Friend WithEvents ToolBarButton17 As System.Windows.Forms.ToolBarButton
     Friend WithEvents MenuItem1_top50Agencies As System.Windows.Forms.MenuItem
-    Friend WithEvents ToolBar4 As System.Windows.Forms.ToolBar
+    Friend WithEvents ToolBar_EditAgency As System.Windows.Forms.ToolBar
     Friend WithEvents MenuItem_noneAgencies As System.Windows.Forms.MenuItem
     Friend WithEvents MenuItem_SendCopyOfmessage As System.Windows.Forms.MenuItem
     Friend WithEvents MenuItem_SelectAllAgencies As System.Windows.Forms.MenuItem
@@ -168,16 +168,16 @@ Partial Public Class MainView
     Friend WithEvents ToolBarButtonOpenWPinExternalBrowser As System.Windows.Forms.ToolBarButton
     Friend WithEvents MenuItem_Settings As System.Windows.Forms.MenuItem
     Friend WithEvents TabPageAgencies As System.Windows.Forms.TabPage
-    Friend WithEvents TabControl2 As System.Windows.Forms.TabControl
+    Friend WithEvents TabControl_Agency As System.Windows.Forms.TabControl
     Friend WithEvents ToolBarButtonRefreshWebPage As System.Windows.Forms.ToolBarButton
     Friend WithEvents TabPageAgents As System.Windows.Forms.TabPage
     Friend WithEvents PanelAgentList As System.Windows.Forms.Panel
-    Friend WithEvents ListView1 As System.Windows.Forms.ListView
-    Friend WithEvents ToolBar3 As System.Windows.Forms.ToolBar
+    Friend WithEvents ListView_Agents As System.Windows.Forms.ListView
+    Friend WithEvents ToolBar_WebPage As System.Windows.Forms.ToolBar
     Friend WithEvents ColumnHeader1 As System.Windows.Forms.ColumnHeader
     Friend WithEvents ColumnHeader2 As System.Windows.Forms.ColumnHeader
     Friend WithEvents ColumnHeader3 As System.Windows.Forms.ColumnHeader
-    Friend WithEvents WebBrowser2 As AxSHDocVw.AxWebBrowser
+    Friend WithEvents WebBrowserWebPage As AxSHDocVw.AxWebBrowser
     Friend WithEvents ColumnHeader4 As System.Windows.Forms.ColumnHeader
     Friend WithEvents ColumnHeader5 As System.Windows.Forms.ColumnHeader
     Friend WithEvents ColumnHeader6 As System.Windows.Forms.ColumnHeader
@@ -188,8 +188,8 @@ Partial Public Class MainView
     Friend WithEvents ToolBarButtonViewInBrowser As System.Windows.Forms.ToolBarButton
     Friend WithEvents ToolBarButtonRefresh As System.Windows.Forms.ToolBarButton
     Friend WithEvents TabPageMap As System.Windows.Forms.TabPage
-    Friend WithEvents ToolBar2 As System.Windows.Forms.ToolBar
-    Friend WithEvents WebBrowser1 As AxSHDocVw.AxWebBrowser
+    Friend WithEvents ToolBar_Map As System.Windows.Forms.ToolBar
+    Friend WithEvents WebBrowserMap As AxSHDocVw.AxWebBrowser
     ''' <summary>
     ''' Friend lets any code in this assembly reach the control directly, but not code in other
     ''' assemblies.

@@ -79,7 +79,7 @@ Module Module_DataProcessing
             ' Loaded rows are marked unchanged, so only later grid edits count as pending changes.
             ProjectData.AcceptChanges()
 
-            mainForm.ToolBar4.Buttons(0).Enabled = False
+            mainForm.ToolBar_EditAgency.Buttons(0).Enabled = False
             ' The handler runs with Nothing for both arguments. If it throws, the agency label is
             ' cleared instead.
             Try
@@ -111,7 +111,7 @@ Module Module_DataProcessing
                 Try
                     .ProgressBar1.Visible = True
                     .setStatus("Connecting www.zalmetro.com Webservice...")
-                    If .TabControl2.SelectedIndex = 0 Then
+                    If .TabControl_Agency.SelectedIndex = 0 Then
                         .TimerProgressAnimation.Enabled = True
                     End If
                     Dim ws As New HeadHunterClient.com.zalmetro.www.HeadHunter
@@ -134,7 +134,7 @@ Module Module_DataProcessing
                     .setStatus("ERROR:" & ex.Message)
                 Finally
                     .TimerProgressAnimation.Enabled = False
-                    If .TabControl2.SelectedIndex = 0 Then
+                    If .TabControl_Agency.SelectedIndex = 0 Then
                         .ProgressBar1.Value = 0
                         .ProgressBar1.Visible = False
                     End If
@@ -164,41 +164,41 @@ Module Module_DataProcessing
         End With
     End Sub
     ''' <summary>
-    ''' Fills ListView1 from cached vAgents rows. An ID of zero or less just clears the list.
+    ''' Fills ListView_Agents from cached vAgents rows. An ID of zero or less just clears the list.
     ''' </summary>
     Private Sub loadAgents(ByVal agencyID As Integer)
         With mainForm
             If agencyID > 0 Then
                 Dim myDT As DataTable = ProjectData.Tables("vAgents")
                 Dim phoneTempText As String
-                .ListView1.Items.Clear()
+                .ListView_Agents.Items.Clear()
                 Dim nodeCounter As Integer = 0
                 For Each myDataRow As DataRow In myDT.Select("Company_ID='" & agencyID & "'")
-                    .ListView1.Items.Add(myDataRow(2))
+                    .ListView_Agents.Items.Add(myDataRow(2))
                     ' The Tag keeps columns 0 and 1 as an integer pair for the selected agent.
-                    .ListView1.Items(nodeCounter).Tag = New Integer() {myDataRow(0), myDataRow(1)}
-                    .ListView1.Items(nodeCounter).SubItems.Add(myDataRow(3))
+                    .ListView_Agents.Items(nodeCounter).Tag = New Integer() {myDataRow(0), myDataRow(1)}
+                    .ListView_Agents.Items(nodeCounter).SubItems.Add(myDataRow(3))
                     phoneTempText = formatPhone(myDataRow(4))
                     ' Column 5 is the extension for phone column 4, and column 9 for column 8. For
                     ' example, extension "12" adds " ext.12" after the formatted number.
                     If myDataRow(5) <> "" Then
                         phoneTempText = phoneTempText & " ext." & myDataRow(5)
                     End If
-                    .ListView1.Items(nodeCounter).SubItems.Add(phoneTempText)
-                    .ListView1.Items(nodeCounter).SubItems.Add(formatPhone(myDataRow(6)))
-                    .ListView1.Items(nodeCounter).SubItems.Add(formatPhone(myDataRow(7)))
+                    .ListView_Agents.Items(nodeCounter).SubItems.Add(phoneTempText)
+                    .ListView_Agents.Items(nodeCounter).SubItems.Add(formatPhone(myDataRow(6)))
+                    .ListView_Agents.Items(nodeCounter).SubItems.Add(formatPhone(myDataRow(7)))
                     phoneTempText = formatPhone(myDataRow(8))
                     If myDataRow(9) <> "" Then
                         phoneTempText = phoneTempText & " ext." & myDataRow(9)
                     End If
-                    .ListView1.Items(nodeCounter).SubItems.Add(phoneTempText)
-                    .ListView1.Items(nodeCounter).SubItems.Add(myDataRow(10))
-                    .ListView1.Items(nodeCounter).SubItems.Add(myDataRow(11))
+                    .ListView_Agents.Items(nodeCounter).SubItems.Add(phoneTempText)
+                    .ListView_Agents.Items(nodeCounter).SubItems.Add(myDataRow(10))
+                    .ListView_Agents.Items(nodeCounter).SubItems.Add(myDataRow(11))
                     nodeCounter += 1
                 Next
-                .ListView1.Update()
+                .ListView_Agents.Update()
             Else
-                .ListView1.Items.Clear()
+                .ListView_Agents.Items.Clear()
             End If
         End With
     End Sub

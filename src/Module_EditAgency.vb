@@ -116,23 +116,23 @@ Module Module_EditAgency
     ''' All three change sets go in one call. Success accepts the vCompany edits, and a web error
     ''' rolls them all back.
     ''' </summary>
-    Friend Sub sendChanges(ByRef addedDT As DataTable, ByRef modyfiedDT As DataTable, _
+    Friend Sub sendChanges(ByRef addedDT As DataTable, ByRef modifiedDT As DataTable, _
     ByRef deletedDT As DataTable)
         ' Deleted rows are sent as they are, without formatting.
         formatDT(addedDT) 'delete extra chars from phones and ZIP codes
-        formatDT(modyfiedDT) 'delete extra chars from phones and ZIP codes
+        formatDT(modifiedDT) 'delete extra chars from phones and ZIP codes
 
         With mainForm
             ' "¦" separates fields, and the same char is passed to the service so both sides split
             ' alike. A value containing "¦" would shift every later field.
             Dim addedArray() As Object = tableToArray(addedDT, "¦"c)
-            Dim modyfiedArray() As Object = tableToArray(modyfiedDT, "¦"c)
+            Dim modifiedArray() As Object = tableToArray(modifiedDT, "¦"c)
             Dim deletedArray() As Object = tableToArray(deletedDT, "¦"c)
             Try
                 .setStatus("Connecting www.zalmetro.com Webservice...")
                 .TimerProgressAnimation.Enabled = True
                 Dim ws As New HeadHunterClient.com.zalmetro.www.HeadHunter
-                Dim iAsyncRes As IAsyncResult = ws.BeginEditAgencies(addedArray, modyfiedArray, deletedArray, "¦"c, Nothing, Nothing)
+                Dim iAsyncRes As IAsyncResult = ws.BeginEditAgencies(addedArray, modifiedArray, deletedArray, "¦"c, Nothing, Nothing)
                 ' The UI thread blocks until the service replies.
                 iAsyncRes.AsyncWaitHandle.WaitOne()
                 Dim myResult As Object() = ws.EndEditAgencies(iAsyncRes)

@@ -208,8 +208,8 @@ Module Module_Profile
                                 ProjectData.Tables("vSent").EndLoadData()
                                 Exit Sub
                             End If
-                            Dim X As DataRow() = ProjectData.Tables("vSent").Select("CompanyID='" & Replace(CStr(tmpSent), "'", "''") & "'")
-                            For Each row As DataRow In X
+                            Dim matchingRows As DataRow() = ProjectData.Tables("vSent").Select("CompanyID='" & Replace(CStr(tmpSent), "'", "''") & "'")
+                            For Each row As DataRow In matchingRows
                                 row("Sent") = True
                             Next
                             ucCount += 1
@@ -376,24 +376,24 @@ Module Module_Profile
         With mainForm
             If UserLoggedIn Then
                 .MenuItem_login.Checked = True
-                .ToolBar1.Buttons(1).Pushed = True
+                .ToolBar_Main.Buttons(1).Pushed = True
                 .ToolBar_Profile.Buttons(0).Pushed = True
 
                 .TabControl1.TabPages(2).Enabled = True
-                .TabControl2.TabPages(3).Enabled = True
-                .TabControl2.TabPages(4).Enabled = True
+                .TabControl_Agency.TabPages(3).Enabled = True
+                .TabControl_Agency.TabPages(4).Enabled = True
                 .TabPageAddAgency.Enabled = True
                 .TabPageAddAgent.Enabled = True
                 .TabPageSendResume.Enabled = True
                 .ToolBar_Profile.Buttons(1).Enabled = True
             Else
                 .MenuItem_login.Checked = False
-                .ToolBar1.Buttons(1).Pushed = False
+                .ToolBar_Main.Buttons(1).Pushed = False
                 .ToolBar_Profile.Buttons(0).Pushed = False
 
                 .TabControl1.TabPages(2).Enabled = False
-                .TabControl2.TabPages(3).Enabled = False
-                .TabControl2.TabPages(4).Enabled = False
+                .TabControl_Agency.TabPages(3).Enabled = False
+                .TabControl_Agency.TabPages(4).Enabled = False
                 .TabPageAddAgency.Enabled = False
                 .TabPageAddAgent.Enabled = False
                 .TabPageSendResume.Enabled = False

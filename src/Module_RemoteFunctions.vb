@@ -81,7 +81,7 @@ Module Module_RemoteFunctions
 
         ' Detached during the bulk load so downloaded rows skip per-column validation; it is
         ' attached again once loading ends.
-        RemoveHandler AgencyTable.ColumnChanging, AddressOf AgencyTable__ColumnChanging
+        RemoveHandler AgencyTable.ColumnChanging, AddressOf AgencyTable_ColumnChanging
 
         Dim sendMessageForm As SendingMessage = New SendingMessage
 
@@ -189,7 +189,7 @@ Module Module_RemoteFunctions
                 mainForm.RemoveOwnedForm(sendMessageForm)
                 sendMessageForm.Close()
 
-                AddHandler AgencyTable.ColumnChanging, AddressOf AgencyTable__ColumnChanging
+                AddHandler AgencyTable.ColumnChanging, AddressOf AgencyTable_ColumnChanging
 
             End Try
 
@@ -197,7 +197,7 @@ Module Module_RemoteFunctions
 
     End Sub
 
-    Sub AgencyTable__ColumnChanging(ByVal sender As System.Object, ByVal e As System.Data.DataColumnChangeEventArgs) Handles AgencyTable.ColumnChanging
+    Sub AgencyTable_ColumnChanging(ByVal sender As System.Object, ByVal e As System.Data.DataColumnChangeEventArgs) Handles AgencyTable.ColumnChanging
 
         Dim errorTxt As String
 
@@ -312,9 +312,9 @@ Module Module_RemoteFunctions
 
         End Select
 
-        ' Any accepted edit enables the first button of ToolBar4.
-        If Not mainForm.ToolBar4.Buttons(0).Enabled Then
-            mainForm.ToolBar4.Buttons(0).Enabled = True
+        ' Any accepted edit enables the first button of ToolBar_EditAgency.
+        If Not mainForm.ToolBar_EditAgency.Buttons(0).Enabled Then
+            mainForm.ToolBar_EditAgency.Buttons(0).Enabled = True
 
         End If
 
@@ -390,9 +390,9 @@ Module Module_RemoteFunctions
 
     Sub AgencyTable_RowDeleted(ByVal sender As Object, ByVal e As System.Data.DataRowChangeEventArgs) Handles AgencyTable.RowDeleted
 
-        ' Deleting an agency also enables the first button of ToolBar4.
-        If Not mainForm.ToolBar4.Buttons(0).Enabled Then
-            mainForm.ToolBar4.Buttons(0).Enabled = True
+        ' Deleting an agency also enables the first button of ToolBar_EditAgency.
+        If Not mainForm.ToolBar_EditAgency.Buttons(0).Enabled Then
+            mainForm.ToolBar_EditAgency.Buttons(0).Enabled = True
 
         End If
 

@@ -40,8 +40,8 @@ Module Module_SendMessage
 
         With mainForm
 
-            Dim AVIEW As New DataView
-            With AVIEW
+            Dim sendToView As New DataView
+            With sendToView
                 .Table = localTable
                 .AllowDelete = False
                 .AllowEdit = True
@@ -50,7 +50,7 @@ Module Module_SendMessage
                 .RowFilter = "Email like '%@%'"
                 .Sort = "CompanyID ASC"
             End With
-            .DataGrid_To.SetDataBinding(AVIEW, "")
+            .DataGrid_To.SetDataBinding(sendToView, "")
 
             ' The flag keeps a second style for "localTable" from being added to the grid.
             If DatagridHasNoStyle Then
@@ -166,17 +166,17 @@ Module Module_SendMessage
 
             With .ListView_Attachments
 
-                Dim alii As ListViewItem
+                Dim attachmentItem As ListViewItem
 
-                For Each alii In .Items
+                For Each attachmentItem In .Items
                     ' Tag holds the file path; the list gets name then bytes, so entries always
                     ' come in pairs.
-                    Dim myFile As New System.IO.FileStream(alii.Tag, System.IO.FileMode.Open, System.IO.FileAccess.Read)
+                    Dim myFile As New System.IO.FileStream(attachmentItem.Tag, System.IO.FileMode.Open, System.IO.FileAccess.Read)
                     If myFile.CanRead Then
                         Dim fileLength As Integer = myFile.Length
                         Dim fileData(fileLength - 1) As Byte
                         myFile.Read(fileData, 0, fileLength)
-                        attachmentCollection.Add(alii.Text)
+                        attachmentCollection.Add(attachmentItem.Text)
                         attachmentCollection.Add(fileData.Clone)
 
                         fileData = Nothing
@@ -206,21 +206,21 @@ Module Module_SendMessage
 
                     .TimerProgressAnimation.Enabled = True
 
-                    Dim xwsObject As New HeadHunter  'this web service object is defined inside the ws Reference.vb file
-                    Dim result As IAsyncResult = xwsObject.BeginSendMessage(dataToSend, "+"c, attachmentCollection.ToArray, destCollection.ToArray, Nothing, Nothing)
+                    Dim webService As New HeadHunter  'this web service proxy is defined in com\zalmetro\www\HeadHunter.vb
+                    Dim result As IAsyncResult = webService.BeginSendMessage(dataToSend, "+"c, attachmentCollection.ToArray, destCollection.ToArray, Nothing, Nothing)
                     ' Blocks the UI thread until the service answers; the sending form was
                     ' refreshed first so it is painted meanwhile.
                     result.AsyncWaitHandle.WaitOne()
 
-                    Dim Arai As Object()
+                    Dim reply As Object()
 
-                    Arai = xwsObject.EndSendMessage(result)
+                    reply = webService.EndSendMessage(result)
 
-                    Call messageProcessor(Arai)
+                    Call messageProcessor(reply)
                     .setStatus("Remote Data obtained")
 
                     ' Sent is set and Send cleared only once the service has taken the message.
-                    If InStr(Arai(0).ToString, "ERROR:", CompareMethod.Text) = 0 Then
+                    If InStr(reply(0).ToString, "ERROR:", CompareMethod.Text) = 0 Then
                         For Each drowA In chosenRows
                             drowA.Item("Sent") = True
                             drowA.Item("Send") = False

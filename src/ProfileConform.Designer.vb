@@ -17,71 +17,71 @@ Partial Class ProfileConform
     'NOTE: The following procedure is required by the Windows Form Designer
     'It can be modified using the Windows Form Designer.  
     'Do not modify it using the code editor.
-    Friend WithEvents TextBox1 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox_ConfirmPassword As System.Windows.Forms.TextBox
     Friend WithEvents Panel1 As System.Windows.Forms.Panel
-    Friend WithEvents DataGrid1 As System.Windows.Forms.DataGrid
-    Friend WithEvents Button2 As System.Windows.Forms.Button
+    Friend WithEvents DataGrid_Profile As System.Windows.Forms.DataGrid
+    Friend WithEvents Button_Continue As System.Windows.Forms.Button
     Friend WithEvents Label1 As System.Windows.Forms.Label
-    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents Button_Back As System.Windows.Forms.Button
     <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
         Me.Panel1 = New System.Windows.Forms.Panel
-        Me.DataGrid1 = New System.Windows.Forms.DataGrid
-        Me.Button1 = New System.Windows.Forms.Button
-        Me.Button2 = New System.Windows.Forms.Button
-        Me.TextBox1 = New System.Windows.Forms.TextBox
+        Me.DataGrid_Profile = New System.Windows.Forms.DataGrid
+        Me.Button_Back = New System.Windows.Forms.Button
+        Me.Button_Continue = New System.Windows.Forms.Button
+        Me.TextBox_ConfirmPassword = New System.Windows.Forms.TextBox
         Me.Label1 = New System.Windows.Forms.Label
         Me.Panel1.SuspendLayout()
-        CType(Me.DataGrid1, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.DataGrid_Profile, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
         '
         'Panel1
         '
-        Me.Panel1.Controls.AddRange(New System.Windows.Forms.Control() {Me.Label1, Me.TextBox1, Me.Button2, Me.Button1, Me.DataGrid1})
+        Me.Panel1.Controls.AddRange(New System.Windows.Forms.Control() {Me.Label1, Me.TextBox_ConfirmPassword, Me.Button_Continue, Me.Button_Back, Me.DataGrid_Profile})
         Me.Panel1.Location = New System.Drawing.Point(16, 16)
         Me.Panel1.Name = "Panel1"
         Me.Panel1.Size = New System.Drawing.Size(384, 264)
         Me.Panel1.TabIndex = 0
         '
-        'DataGrid1
+        'DataGrid_Profile
         '
-        Me.DataGrid1.AlternatingBackColor = System.Drawing.Color.FromArgb(CType(209, Byte), CType(251, Byte), CType(254, Byte))
-        Me.DataGrid1.BackColor = System.Drawing.Color.White
-        Me.DataGrid1.CaptionBackColor = System.Drawing.SystemColors.Info
-        Me.DataGrid1.CaptionForeColor = System.Drawing.SystemColors.ActiveCaption
-        Me.DataGrid1.CaptionText = "You are about to register this information:"
-        Me.DataGrid1.DataMember = ""
-        Me.DataGrid1.Dock = System.Windows.Forms.DockStyle.Top
-        Me.DataGrid1.HeaderForeColor = System.Drawing.SystemColors.ControlText
-        Me.DataGrid1.Name = "DataGrid1"
-        Me.DataGrid1.Size = New System.Drawing.Size(384, 180)
-        Me.DataGrid1.TabIndex = 0
+        Me.DataGrid_Profile.AlternatingBackColor = System.Drawing.Color.FromArgb(CType(209, Byte), CType(251, Byte), CType(254, Byte))
+        Me.DataGrid_Profile.BackColor = System.Drawing.Color.White
+        Me.DataGrid_Profile.CaptionBackColor = System.Drawing.SystemColors.Info
+        Me.DataGrid_Profile.CaptionForeColor = System.Drawing.SystemColors.ActiveCaption
+        Me.DataGrid_Profile.CaptionText = "You are about to register this information:"
+        Me.DataGrid_Profile.DataMember = ""
+        Me.DataGrid_Profile.Dock = System.Windows.Forms.DockStyle.Top
+        Me.DataGrid_Profile.HeaderForeColor = System.Drawing.SystemColors.ControlText
+        Me.DataGrid_Profile.Name = "DataGrid_Profile"
+        Me.DataGrid_Profile.Size = New System.Drawing.Size(384, 180)
+        Me.DataGrid_Profile.TabIndex = 0
         '
-        'Button1
+        'Button_Back
         '
-        Me.Button1.BackColor = System.Drawing.Color.LightSalmon
-        Me.Button1.Location = New System.Drawing.Point(128, 232)
-        Me.Button1.Name = "Button1"
-        Me.Button1.Size = New System.Drawing.Size(120, 23)
-        Me.Button1.TabIndex = 1
-        Me.Button1.Text = "<< Back"
+        Me.Button_Back.BackColor = System.Drawing.Color.LightSalmon
+        Me.Button_Back.Location = New System.Drawing.Point(128, 232)
+        Me.Button_Back.Name = "Button_Back"
+        Me.Button_Back.Size = New System.Drawing.Size(120, 23)
+        Me.Button_Back.TabIndex = 1
+        Me.Button_Back.Text = "<< Back"
         '
-        'Button2
+        'Button_Continue
         '
-        Me.Button2.BackColor = System.Drawing.Color.LightGreen
-        Me.Button2.Location = New System.Drawing.Point(264, 232)
-        Me.Button2.Name = "Button2"
-        Me.Button2.Size = New System.Drawing.Size(120, 23)
-        Me.Button2.TabIndex = 2
-        Me.Button2.Text = "Continue >>"
+        Me.Button_Continue.BackColor = System.Drawing.Color.LightGreen
+        Me.Button_Continue.Location = New System.Drawing.Point(264, 232)
+        Me.Button_Continue.Name = "Button_Continue"
+        Me.Button_Continue.Size = New System.Drawing.Size(120, 23)
+        Me.Button_Continue.TabIndex = 2
+        Me.Button_Continue.Text = "Continue >>"
         '
-        'TextBox1
+        'TextBox_ConfirmPassword
         '
-        Me.TextBox1.Location = New System.Drawing.Point(112, 192)
-        Me.TextBox1.Name = "TextBox1"
-        Me.TextBox1.PasswordChar = Global.Microsoft.VisualBasic.ChrW(42)
-        Me.TextBox1.Size = New System.Drawing.Size(264, 20)
-        Me.TextBox1.TabIndex = 3
-        Me.TextBox1.Text = ""
+        Me.TextBox_ConfirmPassword.Location = New System.Drawing.Point(112, 192)
+        Me.TextBox_ConfirmPassword.Name = "TextBox_ConfirmPassword"
+        Me.TextBox_ConfirmPassword.PasswordChar = Global.Microsoft.VisualBasic.ChrW(42)
+        Me.TextBox_ConfirmPassword.Size = New System.Drawing.Size(264, 20)
+        Me.TextBox_ConfirmPassword.TabIndex = 3
+        Me.TextBox_ConfirmPassword.Text = ""
         '
         'Label1
         '
@@ -102,7 +102,7 @@ Partial Class ProfileConform
         Me.StartPosition = System.Windows.Forms.FormStartPosition.Manual
         Me.Text = "Profile Conformation"
         Me.Panel1.ResumeLayout(False)
-        CType(Me.DataGrid1, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.DataGrid_Profile, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)
 
     End Sub

@@ -31,11 +31,11 @@ Public Class ProfileConform
 
         Call AddCustomDataTableStyle()
 
-        DataGrid1.SetDataBinding(UserData, "Info")
+        DataGrid_Profile.SetDataBinding(UserData, "Info")
 
-        TextBox1.Focus()
+        TextBox_ConfirmPassword.Focus()
 
-        TextBox1.Focus()
+        TextBox_ConfirmPassword.Focus()
         ' Nothing converts to DialogResult.None, which leaves the dialog open until a button sets
         ' OK or Cancel.
         DialogResult = CType(Nothing, System.Windows.Forms.DialogResult)
@@ -54,21 +54,21 @@ Public Class ProfileConform
         Dim cs1 As New DataGridTextBoxColumn
         cs1.MappingName = "Property"
         cs1.HeaderText = "Property"
-        cs1.Width = DataGrid1.Width / 2 - 5
+        cs1.Width = DataGrid_Profile.Width / 2 - 5
         cs1.NullText = ""
         ts1.GridColumnStyles.Add(cs1)
         Dim cs2 As New DataGridTextBoxColumn
         cs2.MappingName = "Value"
         cs2.HeaderText = "Value"
-        cs2.Width = DataGrid1.Width / 2
+        cs2.Width = DataGrid_Profile.Width / 2
         cs2.NullText = ""
         ts1.GridColumnStyles.Add(cs2)
 
-        DataGrid1.TableStyles.Add(ts1)
+        DataGrid_Profile.TableStyles.Add(ts1)
 
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+    Private Sub Button_Back_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_Back.Click
 
         Me.Owner.RemoveOwnedForm(Me)
         DialogResult = CType(DialogResult.Cancel, System.Windows.Forms.DialogResult)
@@ -76,10 +76,10 @@ Public Class ProfileConform
 
     End Sub
 
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+    Private Sub Button_Continue_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_Continue.Click
 
         ' On mismatch the dialog stays open and nothing is registered.
-        If Not TextBox1.Text = Me.password Then
+        If Not TextBox_ConfirmPassword.Text = Me.password Then
             MessageProcessor("ERROR: Password doesn't match.") : Exit Sub
         End If
 

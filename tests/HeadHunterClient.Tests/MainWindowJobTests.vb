@@ -116,10 +116,10 @@ Public Class MainWindowJobTests
 
                               Dim welcome As New FormWelcome(window.mySettings)
                               welcome.Show()
-                              welcome.CheckBox1.Checked = False
+                              welcome.CheckBox_ShowAtStartup.Checked = False
                               Assert.Contains("<setting_value>No</setting_value>", SavedSettings())
                               Assert.Equal("No", window.mySettings("Show `Welcome` dialog"))
-                              welcome.CheckBox1.Checked = True
+                              welcome.CheckBox_ShowAtStartup.Checked = True
                               Assert.Equal("Yes", window.mySettings("Show `Welcome` dialog"))
                               welcome.ButtonEnter.PerformClick()
                           End Sub)
@@ -129,21 +129,21 @@ Public Class MainWindowJobTests
     Public Sub MapAndWebPageTabsFollowTheSelectedAgency()
         ProgramWindow.Run(Sub()
                               window.TabControl1.SelectedIndex = 0
-                              window.TabControl2.SelectedIndex = 0
+                              window.TabControl_Agency.SelectedIndex = 0
                               window.TreeView_Agencies.SelectedNode = ProgramWindow.AgencyNode("Northern Staffing Partners")
-                              window.TabControl2.SelectedIndex = 1
-                              Dim map As String = window.WebBrowser1.LocationURL
+                              window.TabControl_Agency.SelectedIndex = 1
+                              Dim map As String = window.WebBrowserMap.LocationURL
                               Assert.StartsWith("http://www.mapquest.com/maps/map.adp?country=CA&address=100%20King%20Street%20West&city=Toronto&state=ON&zipcode=M5X1A9", map)
-                              ProgramWindow.Press(window.ToolBar2, "Refresh Map")
-                              Assert.Equal(map, window.WebBrowser1.Text)
-                              ProgramWindow.Press(window.ToolBar2, "Open Map in External Browser")
+                              ProgramWindow.Press(window.ToolBar_Map, "Refresh Map")
+                              Assert.Equal(map, window.WebBrowserMap.Text)
+                              ProgramWindow.Press(window.ToolBar_Map, "Open Map in External Browser")
 
-                              window.TabControl2.SelectedIndex = 2
-                              Assert.Equal("http://www.northernstaffing.example", window.WebBrowser2.LocationURL)
-                              ProgramWindow.Press(window.ToolBar3, "Open Web Page in External Browser")
+                              window.TabControl_Agency.SelectedIndex = 2
+                              Assert.Equal("http://www.northernstaffing.example", window.WebBrowserWebPage.LocationURL)
+                              ProgramWindow.Press(window.ToolBar_WebPage, "Open Web Page in External Browser")
                               window.TreeView_Agencies.SelectedNode = ProgramWindow.AgencyNode("Northern Staffing Partners Ottawa")
-                              Assert.Equal("about:blank", window.WebBrowser2.LocationURL)
-                              window.TabControl2.SelectedIndex = 0
+                              Assert.Equal("about:blank", window.WebBrowserWebPage.LocationURL)
+                              window.TabControl_Agency.SelectedIndex = 0
                           End Sub)
         AssertExplorerShows("zipcode=M5X1A9")
         AssertExplorerShows("http://www.northernstaffing.example")
@@ -158,14 +158,14 @@ Public Class MainWindowJobTests
                               Assert.Equal("http://www.zalmetro.com/obvania/headhunter/", online.LocationURL)
                               window.MenuItem_Help.PerformClick()
                               Assert.Equal("http://www.vendor.example/headhunter/help", online.LocationURL)
-                              ProgramWindow.Press(window.ToolBar5, "back")
+                              ProgramWindow.Press(window.ToolBar_Online, "back")
                               Assert.Equal("http://www.zalmetro.com/obvania/headhunter/", online.LocationURL)
-                              ProgramWindow.Press(window.ToolBar5, "forward")
+                              ProgramWindow.Press(window.ToolBar_Online, "forward")
                               Assert.Equal("http://www.vendor.example/headhunter/help", online.LocationURL)
-                              ProgramWindow.Press(window.ToolBar5, "refresh")
-                              ProgramWindow.Press(window.ToolBar5, "home")
+                              ProgramWindow.Press(window.ToolBar_Online, "refresh")
+                              ProgramWindow.Press(window.ToolBar_Online, "home")
                               Assert.Equal("http://www.vendor.example/headhunter/", online.LocationURL)
-                              ProgramWindow.Press(window.ToolBar5, "external")
+                              ProgramWindow.Press(window.ToolBar_Online, "external")
                               window.MenuItemUpdate.PerformClick()
                               Assert.Equal("http://www.vendor.example/headhunter/install.asp", online.LocationURL)
                               ProgramWindow.Press(window.ToolBar_Profile, "remind")
@@ -283,12 +283,12 @@ Public Class MainWindowJobTests
         Session.Start()
         ProgramWindow.Run(Sub()
                               window.TabControl1.SelectedIndex = 0
-                              window.TabControl2.SelectedIndex = 3
+                              window.TabControl_Agency.SelectedIndex = 3
                           End Sub)
         Assert.Equal({"Copying is not allowed."}, CtrlCOnACell(window.DataGrid_EditAgency))
         Assert.Equal("Copying is not allowed.", ProgramWindow.Output("xclip", "-o -selection clipboard"))
         ProgramWindow.Run(Sub()
-                              window.TabControl2.SelectedIndex = 0
+                              window.TabControl_Agency.SelectedIndex = 0
                               window.TabControl1.SelectedIndex = 2
                               window.TabControl_SendMessage.SelectedIndex = 1
                           End Sub)
@@ -341,9 +341,9 @@ Public Class MainWindowJobTests
         Assert.Equal({"You must log in first."}, ProgramWindow.Run(Sub() window.TabControl1.SelectedIndex = 2))
         Assert.Equal({"You must log in first."}, ProgramWindow.Run(Sub()
                                                                       window.TabControl1.SelectedIndex = 0
-                                                                      window.TabControl2.SelectedIndex = 3
+                                                                      window.TabControl_Agency.SelectedIndex = 3
                                                                   End Sub))
-        ProgramWindow.Run(Sub() window.TabControl2.SelectedIndex = 0)
+        ProgramWindow.Run(Sub() window.TabControl_Agency.SelectedIndex = 0)
     End Sub
 
     Private Shared Function Xdotool(ByVal arguments As String) As String()

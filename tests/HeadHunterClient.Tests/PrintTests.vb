@@ -35,7 +35,7 @@ Public Class PrintTests
     Private Shared Function PrintToPdf(ByVal form As FormPrint) As String
         IO.Directory.CreateDirectory(pdfFolder)
         Dim before As String() = IO.Directory.GetFiles(pdfFolder)
-        ProgramWindow.Run(Sub() ProgramWindow.Raise(form.PictureBox1, "OnClick", EventArgs.Empty), Sub(dialog) dialog.DialogResult = DialogResult.OK)
+        ProgramWindow.Run(Sub() ProgramWindow.Raise(form.PictureBox_Print, "OnClick", EventArgs.Empty), Sub(dialog) dialog.DialogResult = DialogResult.OK)
         For i As Integer = 1 To 100
             Dim written As String = IO.Directory.GetFiles(pdfFolder).Except(before).FirstOrDefault()
             If written IsNot Nothing AndAlso New IO.FileInfo(written).Length > 0 Then

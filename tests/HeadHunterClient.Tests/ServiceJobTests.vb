@@ -12,11 +12,11 @@ Public Class ServiceJobTests
                               Dim agency As TreeNode = ProgramWindow.AgencyNode("Northern Staffing Partners")
                               Assert.Contains("city: Toronto", agency.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
                               Assert.Contains("zip/postal: M5X 1A9", agency.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
-                              window.TabControl2.SelectedIndex = 0
+                              window.TabControl_Agency.SelectedIndex = 0
                               window.TreeView_Agencies.SelectedNode = agency.Nodes(0)
-                              Assert.Equal(2, window.ListView1.Items.Count)
-                              Assert.Equal("Anna", window.ListView1.Items(0).Text)
-                              Assert.Equal("(416) 555-0111 ext.12", window.ListView1.Items(0).SubItems(2).Text)
+                              Assert.Equal(2, window.ListView_Agents.Items.Count)
+                              Assert.Equal("Anna", window.ListView_Agents.Items(0).Text)
+                              Assert.Equal("(416) 555-0111 ext.12", window.ListView_Agents.Items(0).SubItems(2).Text)
                           End Sub)
     End Sub
 
@@ -57,11 +57,11 @@ Public Class ServiceJobTests
                               agencies.Rows.Add(added)
                               agencies.Select("CompanyName='Forest City Careers'")(0)("City") = "St. Thomas"
                               agencies.Select("CompanyName='Lakeshore Temps'")(0).Delete()
-                              ProgramWindow.Press(window.ToolBar4, "apply")
+                              ProgramWindow.Press(window.ToolBar_EditAgency, "apply")
                           End Sub)
         Assert.Empty(shown)
         Dim changes As Form_ShowChanges = ProgramWindow.Find(Of Form_ShowChanges)()
-        Dim messages As List(Of String) = ProgramWindow.Run(Sub() changes.Button2.PerformClick())
+        Dim messages As List(Of String) = ProgramWindow.Run(Sub() changes.Button_Continue.PerformClick())
         Assert.Contains("Agency list updated: 1 added, 1 changed, 1 deleted.", messages)
         ProgramWindow.Run(Sub()
                               window.MenuItemRefresh.PerformClick()
@@ -69,12 +69,12 @@ Public Class ServiceJobTests
                               Assert.Null(ProgramWindow.AgencyNode("Lakeshore Temps"))
                               Assert.Contains("city: St. Thomas", ProgramWindow.AgencyNode("Forest City Careers").Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
                               agencies.Select("CompanyName='Forest City Careers'")(0)("City") = "London"
-                              ProgramWindow.Press(window.ToolBar4, "apply")
+                              ProgramWindow.Press(window.ToolBar_EditAgency, "apply")
                           End Sub)
         changes = ProgramWindow.Find(Of Form_ShowChanges)()
-        ProgramWindow.Offline(Sub() ProgramWindow.Run(Sub() changes.Button2.PerformClick()))
+        ProgramWindow.Offline(Sub() ProgramWindow.Run(Sub() changes.Button_Continue.PerformClick()))
         ProgramWindow.Run(Sub()
-                              Assert.StartsWith("ERROR:", window.Label1.Text)
+                              Assert.StartsWith("ERROR:", window.Label_Status.Text)
                               Assert.Equal("St. Thomas", agencies.Select("CompanyName='Forest City Careers'")(0)("City"))
                           End Sub)
     End Sub
@@ -84,15 +84,15 @@ Public Class ServiceJobTests
         Session.Start()
         ProgramWindow.Run(Sub()
                               window.TabControl1.SelectedIndex = 0
-                              window.TabControl2.SelectedIndex = 0
+                              window.TabControl_Agency.SelectedIndex = 0
                               window.MenuItemRefresh.PerformClick()
-                              window.TabControl2.SelectedIndex = 3
+                              window.TabControl_Agency.SelectedIndex = 3
                               Dim grid As DataGrid = window.DataGrid_EditAgency
                               ' The last agency's row and the new-row line below it.
                               Dim newRow As Integer = ProjectData.Tables("vCompany").Rows.Count
                               Assert.True(grid.ClientRectangle.Contains(grid.GetCellBounds(newRow - 1, 1).Location))
                               Assert.True(grid.ClientRectangle.Contains(grid.GetCellBounds(newRow, 1).Location))
-                              window.TabControl2.SelectedIndex = 0
+                              window.TabControl_Agency.SelectedIndex = 0
                           End Sub)
     End Sub
 
@@ -109,15 +109,15 @@ Public Class ServiceJobTests
                                                                 agency("PostalCode") = "12"
                                                                 agency("Email") = "jane.doe@mailexample"
                                                                 agency("City") = "Elsewhere"
-                                                                ProgramWindow.Press(window.ToolBar4, "apply")
+                                                                ProgramWindow.Press(window.ToolBar_EditAgency, "apply")
                                                             End Sub)
         Assert.Contains("You are trying to submit data wit errors. Please go back and correct them first.", messages)
         Dim changes As Form_ShowChanges = ProgramWindow.Find(Of Form_ShowChanges)()
         ProgramWindow.Run(Sub()
-                              Assert.False(changes.Button2.Enabled)
+                              Assert.False(changes.Button_Continue.Enabled)
                               Assert.Equal("ERROR: Postal code must have 6 characters", agency.GetColumnError("PostalCode"))
                               Assert.Equal("ERROR: Invalid Email address", agency.GetColumnError("Email"))
-                              changes.Button3.PerformClick()
+                              changes.Button_Reset.PerformClick()
                               Assert.Equal(city, agency("City"))
                               Assert.False(agencies.HasErrors AndAlso agency.RowState <> DataRowState.Unchanged)
                           End Sub)
@@ -145,7 +145,7 @@ Public Class ServiceJobTests
                                                             End Sub)
         ProgramWindow.Offline(Sub() ProgramWindow.Run(Sub() ProgramWindow.Press(window.ToolBar_SendMessage, "send")))
         ProgramWindow.Run(Sub()
-                              Assert.StartsWith("ERROR:", window.Label1.Text)
+                              Assert.StartsWith("ERROR:", window.Label_Status.Text)
                               For Each id As Object In chosen
                                   Assert.True(CBool(localTable.Rows.Find(id)("Send")))
                                   Assert.False(CBool(localTable.Rows.Find(id)("Sent")))

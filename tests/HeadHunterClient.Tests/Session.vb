@@ -36,8 +36,8 @@ Public Class Session
 
     Public Shared Sub Confirm(ByVal dialog As Form)
         Dim confirmation As ProfileConform = CType(dialog, ProfileConform)
-        confirmation.TextBox1.Text = confirmation.password
-        confirmation.Button2.PerformClick()
+        confirmation.TextBox_ConfirmPassword.Text = confirmation.password
+        confirmation.Button_Continue.PerformClick()
     End Sub
 
     Public Shared Function LogIn(ByVal email As String, ByVal password As String) As List(Of String)
