@@ -171,7 +171,6 @@ Module CommonFunctions
             ' input, so the first matching row wins. When nothing matches, indexing (0) throws and
             ' the result is Nothing.
             convertShortProvinceToLong = CStr(tblProvinces.Select("short like '" & Replace(Province, "'", "''") & "'")(0).Item(1))
-            tblProvinces = Nothing
         Catch ex As Exception
             convertShortProvinceToLong = Nothing
         End Try
@@ -190,7 +189,6 @@ Module CommonFunctions
                 shortProvince = Province
             End If
             convertLongProvinceToShort = CStr(tblProvinces.Select("original like '" & Replace(shortProvince, "'", "''") & "'")(0).Item(0))
-            tblProvinces = Nothing
         Catch ex As Exception
             convertLongProvinceToShort = Nothing
         End Try
@@ -199,7 +197,6 @@ Module CommonFunctions
         Try
             Dim tblCompanyTypes As DataTable = ProjectData.Tables("vCompanyTypes")
             convertShortCompanyTypeToLong = CStr(tblCompanyTypes.Select("short like '" & Replace(typ, "'", "''") & "'")(0).Item(1))
-            tblCompanyTypes = Nothing
         Catch ex As Exception
             convertShortCompanyTypeToLong = Nothing
         End Try
@@ -208,7 +205,6 @@ Module CommonFunctions
         Try
             Dim tblCompanyTypes As DataTable = ProjectData.Tables("vCompanyTypes")
             convertLongCompanyTypeToShort = CStr(tblCompanyTypes.Select("long like '" & Replace(typ, "'", "''") & "'")(0).Item(0))
-            tblCompanyTypes = Nothing
         Catch ex As Exception
             convertLongCompanyTypeToShort = Nothing
         End Try
@@ -217,7 +213,6 @@ Module CommonFunctions
         Try
             Dim vCountries As DataTable = ProjectData.Tables("vCountries")
             convertLongCountryToShort = CStr(vCountries.Select("long like '" & Replace(country, "'", "''") & "'")(0).Item(0))
-            vCountries = Nothing
         Catch ex As Exception
             convertLongCountryToShort = Nothing
         End Try

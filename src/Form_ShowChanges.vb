@@ -45,7 +45,6 @@ Public Class Form_ShowChanges
                     ' version throws.
                     Me.deletedTBL.Rows(Me.deletedTBL.Rows.Count - 1)(column.ColumnName) = deletedRow(column, DataRowVersion.Original)
                 Next
-                Console.WriteLine()
             Next
             DataGrid_Deleted.SetDataBinding(Me.deletedTBL, "")
             ' Each grid gets its own style instance from a fresh call.

@@ -411,7 +411,6 @@ Partial Public Class MainView
                     ' each file its own entry.
                     Me.ListView_Attachments.Items.Add(newitem.Clone)
                 Next
-                newitem = Nothing
                 Me.OpenFileDialog1.Reset()
             Case "remove"
                 If Me.ListView_Attachments.SelectedItems.Count > 0 Then

@@ -136,8 +136,7 @@ Partial Public Class MainView
     ''' replaces whatever the grid copied. KeyCode, as Mono's KeyValue keeps the modifier bits.
     ''' </summary>
     Private Sub DataGrid_EditAgency_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles DataGrid_EditAgency.KeyUp
-        Dim ctrl As Boolean = True
-        If e.Control = ctrl And e.KeyCode = Keys.C Then
+        If e.Control And e.KeyCode = Keys.C Then
             Dim errMsg As String = "Copying is not allowed."
             Clipboard.SetDataObject(errMsg, True)
             Clipboard.SetDataObject(errMsg, True)
@@ -180,8 +179,7 @@ Partial Public Class MainView
     End Sub
 
     Private Sub DataGrid_To_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles DataGrid_To.KeyUp
-        Dim ctrl As Boolean = True
-        If e.Control = ctrl And e.KeyCode = Keys.C Then
+        If e.Control And e.KeyCode = Keys.C Then
             Dim errMsg As String = "Copying is not allowed."
             Clipboard.SetDataObject(errMsg, True)
             Clipboard.SetDataObject(errMsg, True)

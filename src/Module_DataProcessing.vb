@@ -29,7 +29,6 @@ Module Module_DataProcessing
         ' yielding.
         child.Refresh()
         With mainForm
-            Dim temp As TreeNode = New TreeNode
             Dim nodeCounter As Integer = 0
             '1. prepare treeview
             .TreeView_Agencies.Nodes.Clear()

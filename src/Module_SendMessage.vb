@@ -177,10 +177,7 @@ Module Module_SendMessage
                         Dim fileData(fileLength - 1) As Byte
                         myFile.Read(fileData, 0, fileLength)
                         attachmentCollection.Add(attachmentItem.Text)
-                        attachmentCollection.Add(fileData.Clone)
-
-                        fileData = Nothing
-
+                        attachmentCollection.Add(fileData)
                     End If
                     myFile.Close()
                 Next
@@ -212,9 +209,7 @@ Module Module_SendMessage
                     ' refreshed first so it is painted meanwhile.
                     result.AsyncWaitHandle.WaitOne()
 
-                    Dim reply As Object()
-
-                    reply = webService.EndSendMessage(result)
+                    Dim reply As Object() = webService.EndSendMessage(result)
 
                     Call messageProcessor(reply)
                     .setStatus("Remote Data obtained")

@@ -34,11 +34,8 @@ Public Class ProfileConform
         DataGrid_Profile.SetDataBinding(UserData, "Info")
 
         TextBox_ConfirmPassword.Focus()
-
-        TextBox_ConfirmPassword.Focus()
-        ' Nothing converts to DialogResult.None, which leaves the dialog open until a button sets
-        ' OK or Cancel.
-        DialogResult = CType(Nothing, System.Windows.Forms.DialogResult)
+        ' None leaves the dialog open until a button sets OK or Cancel.
+        DialogResult = DialogResult.None
 
     End Sub
 
@@ -71,7 +68,7 @@ Public Class ProfileConform
     Private Sub Button_Back_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_Back.Click
 
         Me.Owner.RemoveOwnedForm(Me)
-        DialogResult = CType(DialogResult.Cancel, System.Windows.Forms.DialogResult)
+        DialogResult = DialogResult.Cancel
         Me.Close()
 
     End Sub
@@ -91,7 +88,7 @@ Public Class ProfileConform
         End If
 
         Me.Owner.RemoveOwnedForm(Me)
-        DialogResult = CType(DialogResult.OK, System.Windows.Forms.DialogResult)
+        DialogResult = DialogResult.OK
 
         Me.Close()
 

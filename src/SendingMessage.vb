@@ -15,8 +15,4 @@ Public Class SendingMessage
         Me.Top = Me.Owner.Top + ((Me.Owner.Height - Me.Height) / 2)
         Me.Left = Me.Owner.Left + ((Me.Owner.Width - Me.Width) / 2)
     End Sub
-
-    Private Sub Label1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label1.Click
-
-    End Sub
 End Class
