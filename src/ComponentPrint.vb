@@ -213,12 +213,11 @@ Public Class ComponentPrint
         Dim Maxi As Single = myTable.Rows.Count - 1
         Dim Maxj As Single = myTable.Columns.Count - 1
         Dim curStringWidth, curColumnWidth, curLineWidth, SumColumnWidth As Single
-        Dim x, XPosition, YPosition, maxPageWidth, maxPageHeight, RowY As Single
+        Dim YPosition, maxPageHeight, RowY As Single
         Dim j, jPosition, XAll As Byte
         Dim columnsCountForPage As Integer()
         Dim pagesForLine As Byte = myUsePagesForLine
         Dim LastPrintedColumnIndexInPage As Integer
-        Dim FinishedColumnIndexInPage As Integer
 
         ' Only the first 256 rows (indices 255 down to 0) are measured. An empty table makes this
         ' -1, and the loop is skipped.
@@ -395,7 +394,7 @@ Public Class ComponentPrint
         Dim curString As String
         Dim curRectF As RectangleF
         Dim cColumnWidth As Single
-        Dim columnIndex, columnAll As Byte
+        Dim columnIndex As Byte
         Dim xOffset As Single
 
         If columnWidths Is Nothing Then

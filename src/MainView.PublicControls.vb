@@ -6,7 +6,6 @@ Imports System.Data.OleDb
 Imports System.io
 Imports System.Globalization.DateTimeFormatInfo
 Imports Microsoft.Win32
-Imports HeadHunterClient.Enums
 
 Partial Public Class MainView
     Inherits System.Windows.Forms.Form

@@ -318,7 +318,7 @@ Module Module_Profile
                 .setStatus("Connecting www.zalmetro.com Webservice...")
                 .TimerProgressAnimation.Enabled = True
 
-                Dim sEmailData As String, sTitleData As String
+                Dim sEmailData As String
                 If isUpdate Then
                     sEmailData = "email=" & oldEmail
                     sEmailData &= Chr(10) & "password=" & oldPassword
@@ -379,9 +379,6 @@ Module Module_Profile
                 .ToolBar_Main.Buttons(1).Pushed = True
                 .ToolBar_Profile.Buttons(0).Pushed = True
 
-                .TabControl1.TabPages(2).Enabled = True
-                .TabControl_Agency.TabPages(3).Enabled = True
-                .TabControl_Agency.TabPages(4).Enabled = True
                 .TabPageAddAgency.Enabled = True
                 .TabPageAddAgent.Enabled = True
                 .TabPageSendResume.Enabled = True
@@ -391,9 +388,6 @@ Module Module_Profile
                 .ToolBar_Main.Buttons(1).Pushed = False
                 .ToolBar_Profile.Buttons(0).Pushed = False
 
-                .TabControl1.TabPages(2).Enabled = False
-                .TabControl_Agency.TabPages(3).Enabled = False
-                .TabControl_Agency.TabPages(4).Enabled = False
                 .TabPageAddAgency.Enabled = False
                 .TabPageAddAgent.Enabled = False
                 .TabPageSendResume.Enabled = False

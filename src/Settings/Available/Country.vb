@@ -2,7 +2,6 @@ Option Strict On
 
 Imports System.Windows.Forms.Application
 
-Imports HeadHunterClient.Application
 Imports HeadHunterClient.Settings.Types
 Imports HeadHunterClient.Settings.Types.Values
 Imports System.Web
